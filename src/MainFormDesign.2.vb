@@ -1,0 +1,4 @@
+Partial Class MainFormDesign
+    Inherits System.Windows.Forms.Form
+
+End Class
