@@ -1,7 +1,6 @@
 Imports Nevron.GraphicsCore
 Imports Nevron.Chart
 Imports Nevron.Chart.WinForm
-Imports NPlot
 Imports System.ComponentModel
 Imports System.IO
 

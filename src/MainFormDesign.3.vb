@@ -56,23 +56,42 @@ Partial Public Class MainFormDesign
             Exit Sub
         End If
     End Sub
+    ''' <summary>
+    ''' The DS1921 twin of loadPreset1923: the same keys for the DS1921 controls, from DS1921Presets.xml.
+    ''' </summary>
+    Private Sub loadPreset1921()
+        If Me.cbDS1921Presets.SelectedIndex < 0 Then Exit Sub
+        Dim preset As String = cbDS1921Presets.SelectedItem.replace(" ", "_")
+        Me.nmDS1921Days.Value = common.GetConfigInfo(preset, "StartDelayDays", "0", "DS1921Presets.xml")(1)
+        Me.nmDS1921Hours.Value = common.GetConfigInfo(preset, "StartDelayHours", "0", "DS1921Presets.xml")(1)
+        Me.nmDS1921Minutes.Value = common.GetConfigInfo(preset, "StartDelayMinutes", "0", "DS1921Presets.xml")(1)
+        Me.nmDS1921SampleRate.Value = common.GetConfigInfo(preset, "SampleRate", "0", "DS1921Presets.xml")(1)
+        Me.cbDS1921Rollover.Checked = common.GetConfigInfo(preset, "RollOver", "0", "DS1921Presets.xml")(1)
+        Me.cbDS1921HighTemp.Checked = common.GetConfigInfo(preset, "EnableHighTempAlarm", "0", "DS1921Presets.xml")(1)
+        Me.nmDS1921HighTempSetting.Value = common.TempForDisplay(common.GetConfigInfo(preset, "HighTempAlarm", "0", "DS1921Presets.xml")(1))
+        Me.cbDS1921LowTemp.Checked = common.GetConfigInfo(preset, "EnableLowTempAlarm", "0", "DS1921Presets.xml")(1)
+        Me.nmDS1921LowTempSetting.Value = common.TempForDisplay(common.GetConfigInfo(preset, "LowTempAlarm", "0", "DS1921Presets.xml")(1))
+        Me.cbDS1921SyncTime.Checked = common.GetConfigInfo(preset, "SyncTime", "0", "DS1921Presets.xml")(1)
+        Me.cbDS1921ClearMemory.Checked = common.GetConfigInfo(preset, "ClearMemory", "0", "DS1921Presets.xml")(1)
+        Me.txtDS1921Description.Text = common.GetConfigInfo(preset, "Description", "", "DS1921Presets.xml")(1)
+    End Sub
 #End Region
-    Private Sub cbDS1923EnableTemp_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbDS1923EnableTemp_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbDS1923EnableTemp.CheckedChanged
         CheckDS1923SettingsEnabled()
     End Sub
-    Private Sub cbDS1923HighTemp_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbDS1923HighTemp_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbDS1923HighTemp.CheckedChanged
         CheckDS1923SettingsEnabled()
     End Sub
-    Private Sub cbDS1923LowTemp_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbDS1923LowTemp_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbDS1923LowTemp.CheckedChanged
         CheckDS1923SettingsEnabled()
     End Sub
-    Private Sub cbDS1923EnableHumid_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbDS1923EnableHumid_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbDS1923EnableHumid.CheckedChanged
         CheckDS1923SettingsEnabled()
     End Sub
-    Private Sub cbDS1923HighHumid_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbDS1923HighHumid_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbDS1923HighHumid.CheckedChanged
         CheckDS1923SettingsEnabled()
     End Sub
-    Private Sub cbDS1923LowHumid_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbDS1923LowHumid_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbDS1923LowHumid.CheckedChanged
         CheckDS1923SettingsEnabled()
     End Sub
     ''' <summary>
@@ -132,14 +151,14 @@ Partial Public Class MainFormDesign
             Me.psTemp.Visible = True
         End If
     End Sub
-    Private Sub cbDS1921Presets_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) 
+    Private Sub cbDS1921Presets_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbDS1921Presets.SelectedIndexChanged
         Me.txtDS1921Preset.Text = Me.cbDS1921Presets.SelectedItem
     End Sub
     Private Sub cbDS1923Presets_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbDS1923Presets.SelectedIndexChanged
             Me.txtDS1923Preset.Text = Me.cbDS1923Presets.SelectedItem
     End Sub
 
-    Private Sub btnSaveMission_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSaveMission_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveMission.Click
             ' The license is checked before anything else, so no dialog or file access happens
             ' without it.
             If Common.enforceLicense() = False Then

@@ -26,7 +26,6 @@ Partial Public Class MainFormDesign
         Dim fStream As IO.Stream = OpenFileDialog1.OpenFile
         Dim sReader As New StreamReader(fStream)
         Dim s As String = ""
-        Dim i As Integer
 
         s = sReader.ReadLine()
 
@@ -162,34 +161,57 @@ Partial Public Class MainFormDesign
 
         'now display the info ready for maybe some more user checks and settings
         lblTempRange.Text = ""
-        i = 0
+        If iButton.ButtonType = "DS1921" Then
+            If Not iButton.HistTemps Is Nothing Then
+                ' Resolution comes from the spacing of the first two bins. For example, bins at
+                ' 20.0 and 20.5 give 0.5. This needs at least two "TempHist" lines.
+                iButton.TempResolution = iButton.HistTemps(1) - iButton.HistTemps(0)
+            Else
+                ' With no histogram lines, resolution falls back to 1.0.
+                iButton.TempResolution = 1.0
+            End If
+        End If
+        ShowMissionData()
+
+        gbButton.Text = iButton.ButtonDesc + " (Restored From File)"
+        lblMissionStatus.Text = "FILE DATA"
+        lblMissionStarted.Visible = True
+        ' CStr formats the start date with the current culture.
+        lblMissionStarted.Text = "Started: " + CStr(iButton.TempMissionStartDateTime)
+        lblCustomDesc.Text = iButton.CustomDesc
+
+        ' The handler is attached after the combo box was reset at the top of this method, so that
+        ' reset does not raise it through this registration.
+        AddHandler cbButtons.SelectedIndexChanged, AddressOf cbButtons_SelectedIndexChanged
+
+    End Sub
+
+    ''' <summary>
+    ''' Shows the mission data held in iButton, read from a logger or restored from a file: the
+    ''' lists, graphs, alarm boxes and sample counts.
+    ''' </summary>
+    Private Sub ShowMissionData()
+        Dim i As Integer
+        ResetListBoxes()
 
         ' A DS1921 shows the histogram panel and a DS1923 shows the humidity panel. Any other type
         ' shows only the temperature data.
         If iButton.ButtonType = "DS1921" Then
             panHistogram.Visible = True
-            DoTempGraph()
             DohistGraph()
 
             'Let's handle the histogram bits first
             iButton.HistLog.Clear()
             If Not iButton.HistTemps Is Nothing Then
-                ' Resolution comes from the spacing of the first two bins. For example, bins at
-                ' 20.0 and 20.5 give 0.5. This needs at least two "TempHist" lines.
-                iButton.TempResolution = iButton.HistTemps(1) - iButton.HistTemps(0)
                 For i = 0 To iButton.HistTemps.Length - 1
                     iButton.HistLog.Add(common.TempString(iButton.HistTemps(i)) + ": " + CStr(iButton.HistCount(i)))
                 Next
-            Else
-                ' With no histogram lines, resolution falls back to 1.0.
-                iButton.TempResolution = 1.0
             End If
             lbHistogram.DataSource = iButton.HistLog
             lbHistogram.Refresh()
 
         ElseIf iButton.ButtonType = "DS1923" Then
             panHumidity.Visible = True
-            DoTempGraph()
             DoHumidityGraph()
 
             'Now the humidity bits
@@ -214,6 +236,7 @@ Partial Public Class MainFormDesign
         End If
 
         ' Now the temperature readings and graph
+        DoTempGraph()
         iButton.TempLog.Clear()
         If Not iButton.TempTimes Is Nothing Then
             For i = 0 To iButton.TempTimes.Length - 1
@@ -231,74 +254,27 @@ Partial Public Class MainFormDesign
             lbAlarms.Refresh()
         End If
 
-        gbButton.Text = iButton.ButtonDesc + " (Restored From File)"
-        lblMissionStatus.Text = "FILE DATA"
-        lblMissionStarted.Visible = True
-        ' CStr formats the start date with the current culture.
-        lblMissionStarted.Text = "Started: " + CStr(iButton.TempMissionStartDateTime)
-        lblCustomDesc.Text = iButton.CustomDesc
-
         'Temp Alarm Stuff
-        gbTempAlarm.Visible = True
-
-        If iButton.isTempAlarmActive = True Then
-
-            ' "ALARM" means at least one "TempAlarm" line was loaded. "ON" means alarms were
-            ' enabled but no events were recorded.
-            If iButton.TempAlarmLog.Count > 0 Then
-                lblTempAlarmSet.ForeColor = Color.Red
-                lblTempAlarmSet.Text = "ALARM"
-            Else
-                lblTempAlarmSet.ForeColor = Color.DarkGreen
-                lblTempAlarmSet.Text = "ON"
-            End If
-            lblLowTempAlarm.Text = common.TempString(iButton.LowTempAlarm)
-            lblHighTempAlarm.Text = common.TempString(iButton.HighTempAlarm)
-
-        Else
-
-            lblTempAlarmSet.ForeColor = Color.DarkGray
-            lblTempAlarmSet.Text = "OFF"
-            lblLowTempAlarm.Text = ""
-            lblHighTempAlarm.Text = ""
-
-        End If
+        ' "ALARM" means at least one "TempAlarm" line was loaded. "ON" means alarms were
+        ' enabled but no events were recorded.
+        ShowAlarmBox(gbTempAlarm, lblTempAlarmSet, lblLowTempAlarm, lblHighTempAlarm, iButton.isTempAlarmActive, _
+                     iButton.TempAlarmLog.Count > 0, common.TempString(iButton.LowTempAlarm), common.TempString(iButton.HighTempAlarm))
 
         'Humidity Alarm stuff
         If iButton.ButtonType = "DS1923" Then
-            gbHumidityAlarm.Visible = True
-
-            If iButton.isHumidityAlarmActive = True Then
-
-                ' Humidity status reads the LowHumidityAlarmed and HighHumidityAlarmed flags, not
-                ' the count of humidity alarm lines.
-                If iButton.LowHumidityAlarmed = True Or iButton.HighHumidityAlarmed = True Then
-                    lblHumidityAlarmSet.ForeColor = Color.Red
-                    lblHumidityAlarmSet.Text = "ALARM"
-                Else
-                    lblHumidityAlarmSet.ForeColor = Color.DarkGreen
-                    lblHumidityAlarmSet.Text = "ON"
-                End If
-                lblLowHumidityAlarm.Text = CStr(iButton.LowHumidityAlarm) + "%"
-                lblHighHumidityAlarm.Text = CStr(iButton.HighHumidityAlarm) + "%"
-
-            Else
-
-                lblHumidityAlarmSet.ForeColor = Color.DarkGray
-                lblHumidityAlarmSet.Text = "OFF"
-                lblLowHumidityAlarm.Text = ""
-                lblHighHumidityAlarm.Text = ""
-
-            End If
+            ' Humidity status reads the LowHumidityAlarmed and HighHumidityAlarmed flags, not
+            ' the count of humidity alarm lines.
+            ShowAlarmBox(gbHumidityAlarm, lblHumidityAlarmSet, lblLowHumidityAlarm, lblHighHumidityAlarm, iButton.isHumidityAlarmActive, _
+                         iButton.LowHumidityAlarmed Or iButton.HighHumidityAlarmed, CStr(iButton.LowHumidityAlarm) + "%", CStr(iButton.HighHumidityAlarm) + "%")
         End If
 
-        ' The handler is attached after the combo box was reset at the top of this method, so that
-        ' reset does not raise it through this registration.
-        AddHandler cbButtons.SelectedIndexChanged, AddressOf cbButtons_SelectedIndexChanged
-
+        ShowSamples(panTempSamples, iButton.TempReadings, lblTempMissionSamples, lblTempMin, lblTempMax, lblTempAverage, AddressOf common.TempString)
+        If iButton.ButtonType = "DS1923" Then
+            ShowSamples(panHumiditySamples, iButton.HumidityReadings, lblHumidMissionSamples, lblHumidMin, lblHumidMax, lblHumidAverage, Function(h) Format(h, "0.0") & "%")
+        End If
     End Sub
 
-    Private Sub btnGraphDisplay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnGraphDisplay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGraphDisplay.Click
 
         ' When the license check fails, no graph dialog opens.
         If Common.enforceLicense() = False Then Exit Sub 'licensing
@@ -310,7 +286,7 @@ Partial Public Class MainFormDesign
         gdf.ShowDialog()
     End Sub
 
-    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         Me.Close()
     End Sub
 
@@ -407,7 +383,7 @@ Partial Public Class MainFormDesign
 #Region "Service Connection"
 
     Private Sub CheckForUpdatesToolStripMenuItem_Click(ByVal sender As System.Object, _
-                                                       ByVal e As System.EventArgs)
+                                                       ByVal e As System.EventArgs) Handles CheckForUpdatesToolStripMenuItem.Click
 
         Try
             Dim sbSvc As New SBSvcLive.SBSvc

@@ -594,7 +594,7 @@ Public Class iButton
             minute = minute + Me.common.BinaryToLong(Microsoft.VisualBasic.Right(Me.common.LongToBinary(TimeStatsBase10(0), True), 4))
             TimeStats(0) = buttonInfo(27)
             Buffer.BlockCopy(TimeStats, 0, TimeStatsBase10, 0, 1)
-            hour = Me.common.BinaryToLong(Me.common.LongToBinary(TimeStatsBase10(0), True).Substring(30, 1)) * 10
+            hour = Me.common.BinaryToLong(Me.common.LongToBinary(TimeStatsBase10(0), True).Substring(29, 2)) * 10
             hour = hour + Me.common.BinaryToLong(Microsoft.VisualBasic.Right(Me.common.LongToBinary(TimeStatsBase10(0), True), 4))
             TimeStats(0) = buttonInfo(28)
             Buffer.BlockCopy(TimeStats, 0, TimeStatsBase10, 0, 1)
@@ -613,7 +613,7 @@ Public Class iButton
             If second + minute + hour + dayOfMonth + month + year = 0 Then
                 Me.TempMissionStartDateTime = Date.Parse("1999/01/01 00:00:00")
             Else
-                Me.TempMissionStartDateTime = Date.Parse(year.ToString & "/" & month.ToString & "/" & dayOfMonth.ToString & " " & hour.ToString & ":" & minute.ToString & ":" & second.ToString)
+                Me.TempMissionStartDateTime = Date.Parse((2000 + year).ToString & "/" & month.ToString & "/" & dayOfMonth.ToString & " " & hour.ToString & ":" & minute.ToString & ":" & second.ToString)
             End If
             Dim tempBitLogState() As SByte = New SByte() {buttonInfo(19)}
             Buffer.BlockCopy(tempBitLogState, 0, buttonInt, 0, 1)
