@@ -46,7 +46,7 @@ Public Class EvaluationForm
             ' throws, the default browser opens the same values as a query string.
             WebBrowser1.Navigate("http://www.licensing.example/register.aspx", "_blank", System.Text.ASCIIEncoding.Default.GetBytes(String.Format("ProductID={0}&Version={1}.{2}", lblRegistration.Text, My.Application.Info.Version.Major, My.Application.Info.Version.Minor)), "")
         Catch ex As Exception
-            System.Diagnostics.Process.Start(String.Format("http://www.licensing.example/register.aspx?ProductID={0}&Version={1}.{2}", lblRegistration.Text, My.Application.Info.Version.Major, My.Application.Info.Version.Minor))
+            System.Diagnostics.Process.Start("xdg-open", String.Format("http://www.licensing.example/register.aspx?ProductID={0}&Version={1}.{2}", lblRegistration.Text, My.Application.Info.Version.Major, My.Application.Info.Version.Minor))
         End Try
 	End Sub
 End Class

@@ -528,28 +528,17 @@ Partial Public Class GraphDisplayDesign
     Private Sub rebindBarSeries(ByVal s As NBarSeries, ByVal graphData As GraphData, ByVal readingType As String)
         'Create the datatable for the series
         Dim dataTable As New DataTable()
-        dataTable.Columns.Add("DateTime", GetType(DateTime))
         dataTable.Columns.Add("Reading", GetType(Double))
+        dataTable.Columns.Add("Count", GetType(Integer))
 
         'Get specified Temp readings of series within the max height and add to graph
-        For i As Integer = graphData.StartIndex To graphData.TimeArray.Length - 1
-            If i > graphData.EndIndex Then Exit For
-
-            Dim dataRow As DataRow = dataTable.NewRow()
-            dataRow("DateTime") = graphData.TimeArray(i)
-
-            If readingType = "Temp" Then
-                dataRow("Reading") = graphData.TempArray(i)
-            ElseIf readingType = "Hum" Then
-                dataRow("Reading") = graphData.HumidArray(i)
-            End If
-
-            dataTable.Rows.Add(dataRow)
+        For i As Integer = 0 To graphData.HistCounts.Length - 1
+            If graphData.HistCounts(i) > 0 Then dataTable.Rows.Add(Format(graphData.HistArray(i), "n2"), graphData.HistCounts(i))
         Next
 
         'Fill the line series from the data table
-        s.XValues.FillFromDataTable(dataTable, "DateTime")
-        s.Values.FillFromDataTable(dataTable, "Reading")
+        s.XValues.FillFromDataTable(dataTable, "Reading")
+        s.Values.FillFromDataTable(dataTable, "Count")
         s.UseXValues = True
     End Sub
 

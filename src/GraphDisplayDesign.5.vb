@@ -73,7 +73,7 @@ Partial Public Class GraphDisplayDesign
     Private Sub UpdateDatasetControl()
         RemoveHandler cbStart.SelectedIndexChanged, AddressOf cbStart_SelectedIndexChanged
         RemoveHandler cbEnd.SelectedIndexChanged, AddressOf cbEnd_SelectedIndexChanged
-        RemoveHandler cbTemperature.CheckedChanged, AddressOf cbTempAverage_CheckedChanged
+        RemoveHandler cbTemperature.Click, AddressOf cbTemperature_Click
         RemoveHandler cbHumidity.CheckedChanged, AddressOf cbHumidity_CheckedChanged
         RemoveHandler cbHistogram.CheckedChanged, AddressOf cbHistogram_CheckedChanged
         RemoveHandler cbTempAlarm.CheckedChanged, AddressOf cbTempAlarm_CheckedChanged
@@ -178,7 +178,7 @@ Partial Public Class GraphDisplayDesign
 
         AddHandler cbStart.SelectedIndexChanged, AddressOf cbStart_SelectedIndexChanged
         AddHandler cbEnd.SelectedIndexChanged, AddressOf cbEnd_SelectedIndexChanged
-        AddHandler cbTemperature.CheckedChanged, AddressOf cbTempAverage_CheckedChanged
+        AddHandler cbTemperature.Click, AddressOf cbTemperature_Click
         AddHandler cbHumidity.CheckedChanged, AddressOf cbHumidity_CheckedChanged
         AddHandler cbHistogram.CheckedChanged, AddressOf cbHistogram_CheckedChanged
         AddHandler cbTempAlarm.CheckedChanged, AddressOf cbTempAlarm_CheckedChanged
@@ -228,6 +228,7 @@ Partial Public Class GraphDisplayDesign
     ''' </summary>
     Private Sub resetAll()
         DataArray(SelectedIndex).Reset()
+        UpdateDatasetControl()
         Dim series As NSeries = Nothing
         series = Me.getChartSeries(Me.tempHumChart, DataArray(SelectedIndex).ButtonId + "Temp")
         If (series IsNot Nothing) Then
@@ -599,7 +600,7 @@ Partial Public Class GraphDisplayDesign
     Private Sub showHumidity()
         ' Show or hide the humidity series.
         Dim graphData As Common.GraphData = DataArray(SelectedIndex)
-        graphData.TempDisplay(cbTemperature.Checked)
+        graphData.HumidDisplay(cbHumidity.Checked)
 
         If graphData.HumidArray Is Nothing Then
             Return
@@ -649,9 +650,9 @@ Partial Public Class GraphDisplayDesign
     ''' </summary>
     Private Sub showHumidityAlarm()
         Dim graphData As Common.GraphData = DataArray(SelectedIndex)
-        graphData.TempAlarmDisplay(cbTempAlarm.Checked)
+        graphData.HumidAlarmDisplay(cbHumidAlarm.Checked)
 
-        If (graphData.TempAlarmMin <> 0 AndAlso graphData.TempAlarmMax <> 0) Then
+        If (graphData.HumidAlarmMin <> 0 AndAlso graphData.HumidAlarmMax <> 0) Then
             ' Humidity limits are drawn on the primary Y axis shared with temperature, which is
             ' why that axis is labelled Temp/RH%.
             Dim tempAxis As NAxis = Me.tempHumChart.Axis(StandardAxis.PrimaryY)
@@ -707,7 +708,7 @@ Partial Public Class GraphDisplayDesign
     ''' </summary>
     Private Sub showAverageHumidity()
         Dim graphData As Common.GraphData = DataArray(SelectedIndex)
-        graphData.TempAverageDisplay(cbTempAverage.Checked)
+        graphData.HumidAverageDisplay(cbHumidAverage.Checked)
 
         If graphData.HumidArray Is Nothing Then
             Return

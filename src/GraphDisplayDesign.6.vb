@@ -78,7 +78,7 @@ Partial Public Class GraphDisplayDesign
 
     Private Sub changeHumidityAlarmColourMin()
         btnHumidAlarmColor.BackColor = ColorDialog1.Color
-        DataArray(SelectedIndex).TempColor = ColorDialog1.Color
+        DataArray(SelectedIndex).HumidAlarmMinColor = ColorDialog1.Color
         With DataArray(SelectedIndex)
             .HumidAlarmMinColor = ColorDialog1.Color
             Dim Axis As NAxis = tempHumChart.Axis(StandardAxis.PrimaryY)
@@ -115,7 +115,7 @@ Partial Public Class GraphDisplayDesign
 
     Private Sub changeHumidityAlarmColourMax()
         btnHumidAlarmColorMax.BackColor = ColorDialog1.Color
-        DataArray(SelectedIndex).TempColor = ColorDialog1.Color
+        DataArray(SelectedIndex).HumidAlarmMaxColor = ColorDialog1.Color
         With DataArray(SelectedIndex)
             .HumidAlarmMaxColor = ColorDialog1.Color
             Dim Axis As NAxis = tempHumChart.Axis(StandardAxis.PrimaryY)
@@ -152,7 +152,7 @@ Partial Public Class GraphDisplayDesign
 
     Private Sub changeAverageHumidityColour()
         btnHumidAverageColor.BackColor = ColorDialog1.Color
-        DataArray(SelectedIndex).TempColor = ColorDialog1.Color
+        DataArray(SelectedIndex).HumidAverageColor = ColorDialog1.Color
         With DataArray(SelectedIndex)
             .HumidAverageColor = ColorDialog1.Color
             Dim Axis As NAxis = tempHumChart.Axis(StandardAxis.PrimaryY)
@@ -263,7 +263,7 @@ Partial Public Class GraphDisplayDesign
         ' The button's BackColor also serves as the stored histogram colour, because showHistogram
         ' passes btnHistColor.BackColor when it creates the series later.
         btnHistColor.BackColor = ColorDialog1.Color
-        DataArray(SelectedIndex).TempColor = ColorDialog1.Color
+        DataArray(SelectedIndex).Histcolor = ColorDialog1.Color
         With DataArray(SelectedIndex)
             .Histcolor = ColorDialog1.Color
             Dim series1 As NSeries = getChartSeries(histChart, .ButtonId & "Hist")
@@ -338,6 +338,7 @@ Partial Public Class GraphDisplayDesign
             ' table styles collection.
             ' Set the backcolor, background color
             ' and caption of the grid
+            dgDataReadings.TableStyles.Clear()
             dgDataReadings.TableStyles.Add(tableStyle)
             dgDataReadings.BackColor = Color.BlanchedAlmond
             dgDataReadings.BackgroundColor = Color.CornflowerBlue
@@ -471,6 +472,8 @@ Partial Public Class GraphDisplayDesign
         End If
 
         UpdateGraphs()
+        tempHumChart.Visible = Not cbHistogram.Checked
+        histChart.Visible = cbHistogram.Checked
         If (graphdata IsNot Nothing) Then
             'remove the series
             removeChartSeries(tempHumChart, graphdata.ButtonId & "Temp")
@@ -658,6 +661,7 @@ Partial Public Class GraphDisplayDesign
             End If
             record = strmReader.ReadLine
         End While
+        strmReader.Close()
 
         ' type stays "NONE" when the file has no Type line, and then neither list below is built.
         i = 0

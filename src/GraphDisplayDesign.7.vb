@@ -617,7 +617,7 @@ Partial Public Class GraphDisplayDesign
     ''' </summary>
     Private Function getChartImage() As Byte()
         Dim ms As New MemoryStream
-        Dim bm As New Bitmap(736, 336, PixelFormat.Format64bppPArgb)
+        Dim bm As New Bitmap(736, 336, PixelFormat.Format32bppPArgb)
         nccGraph.ImageExporter.SaveToStream(ms, NImageFormat.CreateImageFormat("image/jpeg"))
         Dim temp() As Byte
         temp = ms.GetBuffer

@@ -8,6 +8,14 @@ Partial Class MainFormDesign
         cbButtons.SelectedIndex = 0
         AddHandler cbButtons.SelectedIndexChanged, AddressOf cbButtons_SelectedIndexChanged
         ShowScale()
+        ' Mono lays the temperature graph out larger than its tab page, draws no text in the
+        ' temperature alarm limits at their height and hides the average under its caption.
+        psTemp.Bounds = psHumidity.Bounds
+        For Each limit As Label In New Label() {lblLowTempAlarm, lblHighTempAlarm}
+            limit.SetBounds(limit.Left, limit.Top, limit.Width, limit.Height + 4)
+        Next
+        lblTempAverage.BringToFront()
+        CheckDS1923SettingsEnabled()
         cbDS1921Presets.Items.AddRange(common.GetSections("DS1921Presets.xml"))
         cbDS1923Presets.Items.AddRange(common.GetSections("DS1923Presets.xml"))
         If Common.isValidLicense() Then EnableLicensedVersion()
@@ -46,9 +54,9 @@ Partial Class MainFormDesign
         gbButton.Text = iButton.ButtonDesc
         lblButtonClock.Text = iButton.ButtonTime.ToString
         If iButton.MissionActive Then
-            lblMissionStatus.Text = "MISSION IN PROGRESS"
+            lblMissionStatus.Text = "ACTIVE"
         Else
-            lblMissionStatus.Text = "MISSION ENDED"
+            lblMissionStatus.Text = "ENDED"
         End If
         lblMissionStarted.Visible = True
         lblMissionStarted.Text = "Started: " + CStr(iButton.TempMissionStartDateTime)
@@ -57,19 +65,20 @@ Partial Class MainFormDesign
         lblSampleRate.Text = iButton.TempSampleRate & " min"
         lblSUTA.Visible = iButton.WaitingSUTA
 
-        ShowAlarmBox(gbTempAlarm, lblTempAlarmSet, lblLowTempAlarm, lblHighTempAlarm, iButton.isTempAlarmActive, _
-                     iButton.LowTempAlarmed Or iButton.HighTempAlarmed, common.TempString(iButton.LowTempAlarm), common.TempString(iButton.HighTempAlarm))
+        ShowAlarmBox(gbTempAlarm, lblTempAlarmSet, lblLowTempAlarm, lblHighTempAlarm, iButton.isTempAlarmActive, iButton.LowTempAlarmed Or iButton.HighTempAlarmed, _
+                     If(iButton.LowTempAlarmEnabled, common.TempString(iButton.LowTempAlarm), ""), If(iButton.HighTempAlarmEnabled, common.TempString(iButton.HighTempAlarm), ""))
         If iButton.ButtonType = "DS1923" Then
-            ShowAlarmBox(gbHumidityAlarm, lblHumidityAlarmSet, lblLowHumidityAlarm, lblHighHumidityAlarm, iButton.isHumidityAlarmActive, _
-                         iButton.LowHumidityAlarmed Or iButton.HighHumidityAlarmed, iButton.LowHumidityAlarm & "%", iButton.HighHumidityAlarm & "%")
+            ShowAlarmBox(gbHumidityAlarm, lblHumidityAlarmSet, lblLowHumidityAlarm, lblHighHumidityAlarm, iButton.isHumidityAlarmActive, iButton.LowHumidityAlarmed Or iButton.HighHumidityAlarmed, _
+                         If(iButton.LowHumidAlarmEnabled, iButton.LowHumidityAlarm & "%", ""), If(iButton.HighHumidAlarmEnabled, iButton.HighHumidityAlarm & "%", ""))
         End If
 
         panLifeTimeSamples.Visible = True
         lblLifeTimeSamples.Text = CStr(iButton.LifeTimeSamples)
-        panTempSamples.Visible = True
+        ShowSamples(panTempSamples, Nothing, lblTempMissionSamples, lblTempMin, lblTempMax, lblTempAverage, Nothing)
         lblTempMissionSamples.Text = CStr(iButton.TempMissionSamples)
+        ShowSamples(panHumiditySamples, Nothing, lblHumidMissionSamples, lblHumidMin, lblHumidMax, lblHumidAverage, Nothing)
         panHumiditySamples.Visible = iButton.ButtonType = "DS1923"
-        lblHumidMissionSamples.Text = CStr(iButton.HumidMissionSamples)
+        If iButton.HumidEnabled Then lblHumidMissionSamples.Text = CStr(iButton.TempMissionSamples)
 
         panDS1921.Visible = iButton.ButtonType = "DS1921"
         panDS1923.Visible = iButton.ButtonType = "DS1923" Or iButton.ButtonType = "DS1922"
@@ -253,11 +262,8 @@ Partial Class MainFormDesign
         For i As Integer = 0 To settings.Length - 1
             settings(i).Value = common.TempForDisplay(celsius(i))
         Next
-        If iButton.TempReadings IsNot Nothing Or iButton.HumidityReadings IsNot Nothing Then
-            ShowMissionData()
-        ElseIf iButton.ButtonActive Then
-            ShowButtonInfo()
-        End If
+        If iButton.ButtonActive Then ShowButtonInfo()
+        If iButton.TempReadings IsNot Nothing Or iButton.HumidityReadings IsNot Nothing Then ShowMissionData()
     End Sub
 
     ''' <summary>
@@ -268,6 +274,8 @@ Partial Class MainFormDesign
         miCelsius.Checked = common.Scale = "C"
         miFahrenheit.Checked = common.Scale = "F"
         lblScale.Text = "°" & common.Scale
+        ' Mono draws no text in a label lower than its font.
+        lblScale.AutoSize = True
         For Each nm As NumericUpDown In New NumericUpDown() {nmDS1921LowTempSetting, nmDS1921HighTempSetting, nmDS1923LowTempSetting, nmDS1923HighTempSetting}
             nm.Maximum = common.TempForDisplay(85)
             nm.Minimum = common.TempForDisplay(-50)

@@ -58,10 +58,12 @@ Partial Public Class MainFormDesign
 
             If sLine(0) = "TempAlarmHigh" Then
                 iButton.HighTempAlarm = CDbl(sLine(1))
+                iButton.HighTempAlarmEnabled = True
             End If
 
             If sLine(0) = "TempAlarmLow" Then
                 iButton.LowTempAlarm = CDbl(sLine(1))
+                iButton.LowTempAlarmEnabled = True
             End If
 
             If sLine(0) = "HumidAlarmEnabled" Then
@@ -70,10 +72,12 @@ Partial Public Class MainFormDesign
 
             If sLine(0) = "HumidAlarmHigh" Then
                 iButton.HighHumidityAlarm = CDbl(sLine(1))
+                iButton.HighHumidAlarmEnabled = True
             End If
 
             If sLine(0) = "HumidAlarmLow" Then
                 iButton.LowHumidityAlarm = CDbl(sLine(1))
+                iButton.LowHumidAlarmEnabled = True
             End If
 
             If sLine(0) = "CustomDesc" Then
@@ -158,6 +162,7 @@ Partial Public Class MainFormDesign
 
             s = sReader.ReadLine()
         Loop
+        sReader.Close()
 
         'now display the info ready for maybe some more user checks and settings
         lblTempRange.Text = ""
@@ -179,6 +184,7 @@ Partial Public Class MainFormDesign
         ' CStr formats the start date with the current culture.
         lblMissionStarted.Text = "Started: " + CStr(iButton.TempMissionStartDateTime)
         lblCustomDesc.Text = iButton.CustomDesc
+        lblSampleRate.Text = iButton.TempSampleRate & " min"
 
         ' The handler is attached after the combo box was reset at the top of this method, so that
         ' reset does not raise it through this registration.
@@ -256,16 +262,15 @@ Partial Public Class MainFormDesign
 
         'Temp Alarm Stuff
         ' "ALARM" means at least one "TempAlarm" line was loaded. "ON" means alarms were
-        ' enabled but no events were recorded.
-        ShowAlarmBox(gbTempAlarm, lblTempAlarmSet, lblLowTempAlarm, lblHighTempAlarm, iButton.isTempAlarmActive, _
-                     iButton.TempAlarmLog.Count > 0, common.TempString(iButton.LowTempAlarm), common.TempString(iButton.HighTempAlarm))
+        ' enabled but no events were recorded. Only enabled limits are shown, as a file holds no others.
+        ShowAlarmBox(gbTempAlarm, lblTempAlarmSet, lblLowTempAlarm, lblHighTempAlarm, iButton.isTempAlarmActive, iButton.TempAlarmLog.Count > 0, _
+                     If(iButton.LowTempAlarmEnabled, common.TempString(iButton.LowTempAlarm), ""), If(iButton.HighTempAlarmEnabled, common.TempString(iButton.HighTempAlarm), ""))
 
         'Humidity Alarm stuff
         If iButton.ButtonType = "DS1923" Then
-            ' Humidity status reads the LowHumidityAlarmed and HighHumidityAlarmed flags, not
-            ' the count of humidity alarm lines.
-            ShowAlarmBox(gbHumidityAlarm, lblHumidityAlarmSet, lblLowHumidityAlarm, lblHighHumidityAlarm, iButton.isHumidityAlarmActive, _
-                         iButton.LowHumidityAlarmed Or iButton.HighHumidityAlarmed, CStr(iButton.LowHumidityAlarm) + "%", CStr(iButton.HighHumidityAlarm) + "%")
+            ' The same rules for humidity, with its alarm lines.
+            ShowAlarmBox(gbHumidityAlarm, lblHumidityAlarmSet, lblLowHumidityAlarm, lblHighHumidityAlarm, iButton.isHumidityAlarmActive, iButton.HumidityAlarmLog.Count > 0, _
+                         If(iButton.LowHumidAlarmEnabled, CStr(iButton.LowHumidityAlarm) + "%", ""), If(iButton.HighHumidAlarmEnabled, CStr(iButton.HighHumidityAlarm) + "%", ""))
         End If
 
         ShowSamples(panTempSamples, iButton.TempReadings, lblTempMissionSamples, lblTempMin, lblTempMax, lblTempAverage, AddressOf common.TempString)
@@ -371,6 +376,10 @@ Partial Public Class MainFormDesign
         lbHumidityAlarm.Refresh()
         lbHumidityLog.DataSource = Nothing
         lbHumidityLog.Refresh()
+        ' Fresh binding contexts, so a list refilled shorter is not bound at its old position.
+        For Each list As ListBox In New ListBox() {lbTempLog, lbAlarms, lbHistogram, lbHumidityAlarm, lbHumidityLog}
+            list.BindingContext = New BindingContext()
+        Next
     End Sub
 
     Private Sub EnableLicensedVersion()
@@ -413,7 +422,7 @@ Partial Public Class MainFormDesign
 
                     ' The version key goes into the download address and opens with the system's
                     ' default handler.
-                    Process.Start(String.Format("http://www.updates.example/Download.aspx?Version={0}", fullVersionKey))
+                    Process.Start("xdg-open", String.Format("http://www.updates.example/Download.aspx?Version={0}", fullVersionKey))
 
                 Else
 
@@ -423,7 +432,7 @@ Partial Public Class MainFormDesign
 
                     If result = Windows.Forms.DialogResult.Yes Then
 
-                        Process.Start(String.Format("http://www.updates.example/Download.aspx?Version={0}", freeVersionKey))
+                        Process.Start("xdg-open", String.Format("http://www.updates.example/Download.aspx?Version={0}", freeVersionKey))
 
                     End If
 
@@ -441,7 +450,7 @@ Partial Public Class MainFormDesign
 
                     If result = Windows.Forms.DialogResult.Yes Then
 
-                        Process.Start(String.Format("http://www.updates.example/Download.aspx?Version={0}", fullVersionKey))
+                        Process.Start("xdg-open", String.Format("http://www.updates.example/Download.aspx?Version={0}", fullVersionKey))
 
                     End If
 
@@ -456,7 +465,7 @@ Partial Public Class MainFormDesign
 
                     If result = Windows.Forms.DialogResult.Yes Then
 
-                        Process.Start(String.Format("http://www.updates.example/Download.aspx?Version={0}", freeVersionKey))
+                        Process.Start("xdg-open", String.Format("http://www.updates.example/Download.aspx?Version={0}", freeVersionKey))
 
                     End If
 

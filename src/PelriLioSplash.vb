@@ -23,7 +23,7 @@ Public NotInheritable Class PelriLioSplash
 
 
   Private Sub lnkPelrilio_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkPelrilio.LinkClicked
-    System.Diagnostics.Process.Start("http://www.vendor.example")
+    System.Diagnostics.Process.Start("xdg-open", "http://www.vendor.example")
   End Sub
 
   ''' <summary>
@@ -34,11 +34,11 @@ Public NotInheritable Class PelriLioSplash
     Me.Close()
   End Sub
 
-  Private Sub lnkDravevia_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkDravevia.LinkClicked
-    System.Diagnostics.Process.Start("http://www.developer.example")
+  Private Sub lnkDravevia_LinkClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lnkDravevia.Click
+    System.Diagnostics.Process.Start("xdg-open", "http://www.developer.example")
   End Sub
 
   Private Sub lnkEmail_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkEmail.LinkClicked
-    System.Diagnostics.Process.Start("mailto:info@vendor.example")
+    System.Diagnostics.Process.Start("xdg-open", "mailto:info@vendor.example")
   End Sub
 End Class

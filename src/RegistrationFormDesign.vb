@@ -20,7 +20,7 @@ Public Class RegistrationFormDesign
                                 System.Text.Encoding.Default.GetBytes(String.Format("ProductID={0}&Version={1}.{2}", lblRegistration.Text, My.Application.Info.Version.Major, My.Application.Info.Version.Minor)), "")
         Catch ex As Exception
             'if there is any kind of alternative browser control problem, just load the page in the standard browser
-            System.Diagnostics.Process.Start(String.Format("http://www.product-registration.example/register.aspx?ProductID={0}&Version={1}.{2}", lblRegistration.Text, My.Application.Info.Version.Major, My.Application.Info.Version.Minor))
+            System.Diagnostics.Process.Start("xdg-open", String.Format("http://www.product-registration.example/register.aspx?ProductID={0}&Version={1}.{2}", lblRegistration.Text, My.Application.Info.Version.Major, My.Application.Info.Version.Minor))
         End Try
     End Sub
 
@@ -52,7 +52,7 @@ Public Class RegistrationFormDesign
         End If
     End Sub
 
-    Private Sub lnkDravevia_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkDravevia.LinkClicked
-        System.Diagnostics.Process.Start("http://www.vendor-site.example")
+    Private Sub lnkDravevia_LinkClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lnkDravevia.Click
+        System.Diagnostics.Process.Start("xdg-open", "http://www.vendor-site.example")
     End Sub
 End Class

@@ -104,11 +104,15 @@ Namespace com.dalsemi.onewire.container
         End Sub
 
         Public Sub doSpeed()
-            If Not isPresent() Then Throw New OneWireException("Device " & address & " not found on the 1-Wire bus")
+            isPresent()
         End Sub
 
+        ''' <summary>
+        ''' True for a device on the bus; for one taken off it, this throws OneWireException as every call does.
+        ''' </summary>
         Public Function isPresent() As Boolean
-            Return Logger.Addresses().Contains(address)
+            If Not Logger.Addresses().Contains(address) Then Throw New OneWireException("Device " & address & " not found on the 1-Wire bus")
+            Return True
         End Function
 
         Friend Function Snapshot() As Logger
