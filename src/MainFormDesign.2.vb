@@ -252,8 +252,12 @@ Partial Class MainFormDesign
     ''' Saves the scale, so every Common finds it, keeps the alarm settings at the same temperature
     ''' and shows the data on screen again in the new scale.
     ''' </summary>
+    Private Function TempAlarmSettings() As NumericUpDown()
+        Return New NumericUpDown() {nmDS1921LowTempSetting, nmDS1921HighTempSetting, nmDS1923LowTempSetting, nmDS1923HighTempSetting}
+    End Function
+
     Private Sub SetScale(ByVal scale As String)
-        Dim settings() As NumericUpDown = {nmDS1921LowTempSetting, nmDS1921HighTempSetting, nmDS1923LowTempSetting, nmDS1923HighTempSetting}
+        Dim settings() As NumericUpDown = TempAlarmSettings()
         Dim celsius() As Double = (From nm In settings Select common.TempFromDisplay(nm.Value)).ToArray()
         common.WriteLogInfo("Settings", "Scale", scale, "PelriLio.xml")
         common.CheckScale()
@@ -276,7 +280,7 @@ Partial Class MainFormDesign
         lblScale.Text = "°" & common.Scale
         ' Mono draws no text in a label lower than its font.
         lblScale.AutoSize = True
-        For Each nm As NumericUpDown In New NumericUpDown() {nmDS1921LowTempSetting, nmDS1921HighTempSetting, nmDS1923LowTempSetting, nmDS1923HighTempSetting}
+        For Each nm As NumericUpDown In TempAlarmSettings()
             nm.Maximum = common.TempForDisplay(85)
             nm.Minimum = common.TempForDisplay(-50)
         Next
