@@ -105,7 +105,7 @@ Public Class Common
         If System.IO.File.Exists(filePath) Then
             Dim doc As New XmlDocument
             doc.Load(filePath)
-            Dim node As XmlNode = doc.DocumentElement.SelectSingleNode(section & "/" & key)
+            Dim node As XmlNode = doc.DocumentElement.SelectSingleNode(XmlConvert.EncodeLocalName(section) & "/" & key)
             If node IsNot Nothing Then result(1) = node.InnerText
         End If
         Return result
@@ -120,8 +120,9 @@ Public Class Common
             Directory.CreateDirectory(DataFolder)
             doc.AppendChild(doc.CreateElement("PelriLio"))
         End If
-        Dim sectionNode As XmlNode = doc.DocumentElement.SelectSingleNode(section)
-        If sectionNode Is Nothing Then sectionNode = doc.DocumentElement.AppendChild(doc.CreateElement(section))
+        Dim sectionName As String = XmlConvert.EncodeLocalName(section)
+        Dim sectionNode As XmlNode = doc.DocumentElement.SelectSingleNode(sectionName)
+        If sectionNode Is Nothing Then sectionNode = doc.DocumentElement.AppendChild(doc.CreateElement(sectionName))
         Dim keyNode As XmlNode = sectionNode.SelectSingleNode(key)
         If keyNode Is Nothing Then keyNode = sectionNode.AppendChild(doc.CreateElement(key))
         keyNode.InnerText = value
@@ -129,14 +130,15 @@ Public Class Common
     End Sub
 
     ''' <summary>
-    ''' The section names of an XML file (the preset names), with underscores shown as spaces.
+    ''' The section names of an XML file (the preset names), decoded from the element names that
+    ''' GetConfigInfo and WriteLogInfo encode them into, with underscores shown as spaces.
     ''' </summary>
     Public Function GetSections(ByVal file As String) As String()
         Dim filePath As String = Path.Combine(DataFolder, file)
         If Not System.IO.File.Exists(filePath) Then Return New String() {}
         Dim doc As New XmlDocument
         doc.Load(filePath)
-        Return (From n As XmlNode In doc.DocumentElement.ChildNodes Select n.Name.Replace("_", " ")).ToArray()
+        Return (From n As XmlNode In doc.DocumentElement.ChildNodes Select XmlConvert.DecodeName(n.Name).Replace("_", " ")).ToArray()
     End Function
 #End Region
 

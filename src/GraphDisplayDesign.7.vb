@@ -34,11 +34,12 @@ Partial Public Class GraphDisplayDesign
 
         If graphData.TempAlarmLog IsNot Nothing Then
             ' TempAlarmLog holds pairs: an even index is the description and the next index is its
-            ' duration. Four entries therefore give two rows.
+            ' duration. Four entries therefore give two rows; a last line without a duration
+            ' (one line per alarm on a DS1923/DS1922) leaves its duration blank.
             For i = 0 To graphData.TempAlarmLog.Count - 1 Step 2
                 Dim rowAlarmLog As DataRow = alarmLog.NewRow
                 rowAlarmLog("AlarmDesc") = graphData.TempAlarmLog(i)
-                rowAlarmLog("Duration") = graphData.TempAlarmLog(i + 1)
+                If i + 1 < graphData.TempAlarmLog.Count Then rowAlarmLog("Duration") = graphData.TempAlarmLog(i + 1)
                 alarmLog.Rows.Add(rowAlarmLog)
             Next
         End If
@@ -217,7 +218,7 @@ Partial Public Class GraphDisplayDesign
             For i = 0 To graphData.TempAlarmLog.Count - 1 Step 2
                 dbAlarmLog = alarmLog.NewRow
                 dbAlarmLog("AlarmDesc") = graphData.TempAlarmLog(i)
-                dbAlarmLog("Duration") = graphData.TempAlarmLog(i + 1)
+                If i + 1 < graphData.TempAlarmLog.Count Then dbAlarmLog("Duration") = graphData.TempAlarmLog(i + 1)
                 alarmLog.Rows.Add(dbAlarmLog)
             Next
         End If

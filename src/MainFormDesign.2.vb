@@ -19,6 +19,16 @@ Partial Class MainFormDesign
         cbDS1921Presets.Items.AddRange(common.GetSections("DS1921Presets.xml"))
         cbDS1923Presets.Items.AddRange(common.GetSections("DS1923Presets.xml"))
         If Common.isValidLicense() Then EnableLicensedVersion()
+        lblSUTA.Text = "Logging waits for a temperature alarm"
+        lblSUTA.BringToFront()
+        lblHelp.Text = String.Format("Click Refresh List to find the loggers on the 1-Wire adapter, then pick one from the list to see its details.{0}{0}" & _
+            "Click Load Data to read its samples, alarms and graphs.{0}{0}" & _
+            "Start or stop a mission on the Mission Control tab; its settings can be saved and loaded as presets.{0}{0}" & _
+            "Save Current Mission keeps the data read in a file, and Load Mission Data shows such a file again.{0}{0}" & _
+            "Click Reports to graph, compare, print or export the data.", vbCrLf)
+        ' Mono sizes a wrapping label to one line per paragraph, which would cut the help short.
+        lblHelp.AutoSize = False
+        lblHelp.Size = lblHelp.GetPreferredSize(New Size(lblHelp.MaximumSize.Width, 0))
     End Sub
 
 #Region "Read loggers"
@@ -63,6 +73,7 @@ Partial Class MainFormDesign
         lblTempRange.Text = common.TempString(iButton.MinTemp) & " to " & common.TempString(iButton.MaxTemp)
         lblCustomDesc.Text = iButton.CustomDesc
         lblSampleRate.Text = iButton.TempSampleRate & " min"
+        lblHumiditySampleRate.Text = lblSampleRate.Text
         lblSUTA.Visible = iButton.WaitingSUTA
 
         ShowAlarmBox(gbTempAlarm, lblTempAlarmSet, lblLowTempAlarm, lblHighTempAlarm, iButton.isTempAlarmActive, iButton.LowTempAlarmed Or iButton.HighTempAlarmed, _
@@ -185,7 +196,7 @@ Partial Class MainFormDesign
                               cbDS1923LowTemp.Checked, common.TempFromDisplay(nmDS1923LowTempSetting.Value), _
                               cbDS1923HighHumid.Checked, nmDS1923HighHumidSetting.Value, cbDS1923LowHumid.Checked, nmDS1923LowHumidSetting.Value, _
                               cbDS1923SyncTime.Checked, StartDelayMinutes(nmDS1923Days, nmDS1923Hours, nmDS1923Minutes), nmDS1923SampleRate.Value, _
-                              cbDS1923StartOnTemp.Checked, cbDS1923TempResolution.Text, cbDS1923HumidResolution.Text, _
+                              cbDS1923StartOnTemp.Checked And cbDS1923StartOnTemp.Enabled, cbDS1923TempResolution.Text, cbDS1923HumidResolution.Text, _
                               cbDS1923EnableTemp.Checked, cbDS1923EnableHumid.Checked, cbDS1923ClearMemory.Checked, txtDS1923Description.Text) Then
             cbButtons_SelectedIndexChanged(cbButtons, EventArgs.Empty)
         End If

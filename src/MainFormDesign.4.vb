@@ -185,6 +185,7 @@ Partial Public Class MainFormDesign
         lblMissionStarted.Text = "Started: " + CStr(iButton.TempMissionStartDateTime)
         lblCustomDesc.Text = iButton.CustomDesc
         lblSampleRate.Text = iButton.TempSampleRate & " min"
+        lblHumiditySampleRate.Text = lblSampleRate.Text
 
         ' The handler is attached after the combo box was reset at the top of this method, so that
         ' reset does not raise it through this registration.

@@ -524,11 +524,11 @@ Namespace com.dalsemi.onewire.container
         End Function
 
         ''' <summary>
-        ''' The number of the channel's samples in memory.
+        ''' The number of the mission's samples in memory, whichever channels are logged.
         ''' </summary>
         Public Function getMissionSampleCount(ByVal channel As Integer) As Integer
             Dim L As Logger = Snapshot()
-            Return If(L.Channel(channel), L.Total() - L.First(), 0)
+            Return L.Total() - L.First()
         End Function
 
         Public Function getMissionSample(ByVal channel As Integer, ByVal index As Integer) As Double

@@ -49,6 +49,7 @@ Public Class LoggerTests
         WriteBus(Loggers)
         Using m = Shown()
             Assert.Equal({"D9000000139A2781", T21, T23, T22}, m.cbButtons.Items.Cast(Of String)())
+            Assert.Contains("Click Refresh List", m.lblHelp.Text)
         End Using
     End Sub
 
@@ -74,7 +75,7 @@ Public Class LoggerTests
             Assert.True(m.psTemp.Visible)
 
             Pick(m, T23)
-            Assert.Equal({"ON", "ALARM", "", "60%", "4", ""}, Texts(m.lblTempAlarmSet, m.lblHumidityAlarmSet, m.lblLowHumidityAlarm, m.lblHighHumidityAlarm, m.lblHumidMissionSamples, m.lblTempMax))
+            Assert.Equal({"ON", "ALARM", "", "60%", "4", "", "10 min"}, Texts(m.lblTempAlarmSet, m.lblHumidityAlarmSet, m.lblLowHumidityAlarm, m.lblHighHumidityAlarm, m.lblHumidMissionSamples, m.lblTempMax, m.lblHumiditySampleRate))
             m.btnGo.PerformClick()
             Assert.Equal({"22.0°C", "55.2%", "63.0%"}, Texts(m.lblTempMax, m.lblHumidMin, m.lblHumidMax))
             m.tabMain.SelectedTab = m.tpHumidity
@@ -145,11 +146,31 @@ Public Class LoggerTests
     End Sub
 
     <Fact>
+    Public Sub DS1923MissionWithoutTemperatureStartsAndSendsNoGreyedStartOnAlarm()
+        WriteBus(Loggers)
+        Using m = Shown()
+            Pick(m, T23)
+            m.cbDS1923EnableTemp.Checked = True
+            m.cbDS1923LowTemp.Checked = True
+            m.cbDS1923StartOnTemp.Checked = True
+            m.cbDS1923EnableTemp.Checked = False
+            m.cbDS1923EnableHumid.Checked = True
+            ' Should the start wait for a temperature sample for ever, the logger leaves the bus after 20 s and the wait ends in an error.
+            Using limit As New Threading.Timer(Sub() File.Delete(Bus), Nothing, 20000, Threading.Timeout.Infinite), dialogs As New Dialogs(DialogResult.Yes, DialogResult.OK)
+                m.btnDS1923StartMission.PerformClick()
+            End Using
+            Assert.Equal("ACTIVE", m.lblMissionStatus.Text)
+            Assert.Subset(File.ReadAllLines(Bus).ToHashSet(), New HashSet(Of String)({"temp_channel=0", "humidity_channel=1", "start_on_temp_alarm=0"}))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub StopEndsTheMissionUnlessCancelled()
-        WriteBus(Loggers(0) & "|mission_running=1", Loggers(1) & "|mission_running=1")
+        WriteBus(Loggers(0) & "|mission_running=1", Loggers(1) & "|mission_running=1|start_on_temp_alarm=1")
         Using m = Shown()
             For Each logger In {Tuple.Create(T21, m.btnDS1921EndMission), Tuple.Create(T23, m.btnDS1923EndMission)}
                 Pick(m, logger.Item1)
+                Assert.Equal(logger.Item1 = T23, m.lblSUTA.Visible And m.lblSUTA.Text.Contains("temperature alarm"))
                 Using dialogs As New Dialogs(DialogResult.No)
                     logger.Item2.PerformClick()
                     Assert.Contains("Stop the current mission?", dialogs.Texts.Single())
@@ -191,11 +212,11 @@ Public Class LoggerTests
             Pick(m, T23)
             m.cbDS1923EnableHumid.Checked = True
             m.nmDS1923LowTempSetting.Value = 14
-            m.txtDS1923Preset.Text = "Seed Room B"
+            m.txtDS1923Preset.Text = "2 Seed Trays & Co/°C"
             m.btnDS1923SavePreset.PerformClick()
             m.cbDS1923EnableHumid.Checked = False
             m.nmDS1923LowTempSetting.Value = 50
-            m.cbDS1923Presets.SelectedItem = "Seed Room B"
+            m.cbDS1923Presets.SelectedItem = "2 Seed Trays & Co/°C"
             m.btnDS1923PresetLoad.PerformClick()
             Assert.True(m.nmDS1923LowTempSetting.Value = 14 And m.cbDS1923EnableHumid.Checked And m.nmDS1923LowHumidSetting.Enabled)
             m.miCelsius.PerformClick()
@@ -203,7 +224,7 @@ Public Class LoggerTests
         End Using
         Using m As New MainFormDesign
             m.Show()
-            Assert.Equal({"Cold Room A", "Seed Room B"}, m.cbDS1921Presets.Items.Cast(Of String)().Concat(m.cbDS1923Presets.Items.Cast(Of String)()))
+            Assert.Equal({"Cold Room A", "2 Seed Trays & Co/°C"}, m.cbDS1921Presets.Items.Cast(Of String)().Concat(m.cbDS1923Presets.Items.Cast(Of String)()))
         End Using
     End Sub
 

@@ -72,7 +72,7 @@ Public Class MissionFileTests
     Private Shared Function Shown(ByVal m As MainFormDesign) As String()
         Dim labels As IEnumerable(Of Label) = {m.lblTempAlarmSet, m.lblLowTempAlarm, m.lblHighTempAlarm, m.lblTempMissionSamples, m.lblTempMin, m.lblTempMax,
                                                m.lblTempAverage, m.lblHumidityAlarmSet, m.lblLowHumidityAlarm, m.lblHighHumidityAlarm, m.lblMissionStarted, m.lblCustomDesc, m.lblSampleRate}
-        If m.panHumiditySamples.Visible Then labels = labels.Concat({m.lblHumidMissionSamples, m.lblHumidMin, m.lblHumidMax, m.lblHumidAverage})
+        If m.panHumiditySamples.Visible Then labels = labels.Concat({m.lblHumidMissionSamples, m.lblHumidMin, m.lblHumidMax, m.lblHumidAverage, m.lblHumiditySampleRate})
         Return {m.lbTempLog, m.lbAlarms, m.lbHistogram, m.lbHumidityLog, m.lbHumidityAlarm}.Select(Function(l) String.Join("|", l.Items.Cast(Of String))).Concat(
             labels.Select(Function(l) l.Text)).Concat({Joined(m.gbHumidityAlarm.Visible, m.panHistogram.Visible, m.panHumidity.Visible, m.panHumiditySamples.Visible),
             Picture(m.psTemp), Picture(m.psHist), Picture(m.psHumidity)}).ToArray()
