@@ -130,6 +130,9 @@ Partial Public Class GraphDisplayDesign
             "on the left.{0}{0}You have the option to print or export the graph/readings using the buttons found on the bottom of the page." & _
             "{0}{0}To zoom into data on the graph, click and drag from top left to bottom right on the data you wish to see.{0}To zoom out again, " & _
             "click and drag from bottom right to top left.", vbCrLf)
+        ' As in the main window, Mono would size this wrapping label to one line per paragraph.
+        lblHelp.AutoSize = False
+        lblHelp.Size = lblHelp.GetPreferredSize(New Size(lblHelp.MaximumSize.Width, 0))
     End Sub
 
     Private Sub OnValueChanged(ByVal sender As Object, ByVal e As EventArgs)

@@ -21,6 +21,7 @@ Partial Class MainFormDesign
         If Common.isValidLicense() Then EnableLicensedVersion()
         lblSUTA.Text = "Logging waits for a temperature alarm"
         lblSUTA.BringToFront()
+        lblSUTA.Visible = False
         lblHelp.Text = String.Format("Click Refresh List to find the loggers on the 1-Wire adapter, then pick one from the list to see its details.{0}{0}" & _
             "Click Load Data to read its samples, alarms and graphs.{0}{0}" & _
             "Start or stop a mission on the Mission Control tab; its settings can be saved and loaded as presets.{0}{0}" & _

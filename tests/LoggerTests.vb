@@ -50,6 +50,7 @@ Public Class LoggerTests
         Using m = Shown()
             Assert.Equal({"D9000000139A2781", T21, T23, T22}, m.cbButtons.Items.Cast(Of String)())
             Assert.Contains("Click Refresh List", m.lblHelp.Text)
+            Assert.False(m.lblSUTA.Visible)
         End Using
     End Sub
 

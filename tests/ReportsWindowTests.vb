@@ -94,6 +94,7 @@ Public Class ReportsWindowTests
             Assert.Equal({18.0, 18.5, 19.5, 21, 22, 22.5}, Values(g, DS1923 & "Temp"))
             Assert.Equal({55.2, 57, 61.2, 63, 58.2, 52.2}, Values(g, DS1923 & "Hum"))
             Assert.False(g.gbHistogram.Visible Or g.btnAlarmLog.Visible)
+            Assert.True(g.lblHelp.Height >= TextRenderer.MeasureText(g.lblHelp.Text, g.lblHelp.Font, New Size(200, 0), TextFormatFlags.WordBreak).Height)
             Act(g, Sub() g.btnInsertDataset.PerformClick())
             Assert.Equal({DS1923 & " Currently Loaded", Saved & " Freezer"}, g.cbGraphData.Items.Cast(Of String)())
             Act(g, Sub() g.cbGraphData.SelectedIndex = 0, Sub() g.cbGraphData.SelectedIndex = 1, Sub() g.cbHistogram.Checked = True)
