@@ -42,16 +42,16 @@ Partial Public Class GraphDisplayDesign
             btnAlarmLog.Visible = False
         End If
 
-        ' A dataset is built only when the logger has temperature or humidity times. Otherwise
-        ' DataArray stays as passed in and may still be Nothing, which the series setup methods
-        ' return early on.
+        ' A dataset is built only when the logger has temperature or humidity times; its times are
+        ' the humidity times when no temperatures were logged. Otherwise DataArray stays as passed
+        ' in and may still be Nothing, which the series setup methods return early on.
         If Not iButton.TempTimes Is Nothing Or _
                  Not iButton.HumidityTimes Is Nothing Then
             'Fill grapharray with current iButton
             Dim gd As New GraphData(iButton.DataDescription, iButton.ButtonType, _
                             iButton.TempMissionStartDateTime, iButton.TempSampleRate, _
                             iButton.TempReadings, iButton.HumidityReadings, iButton.HistTemps, _
-                            iButton.HistCount, iButton.TempTimes, iButton.TempAlarmLog, _
+                            iButton.HistCount, If(iButton.TempTimes, iButton.HumidityTimes), iButton.TempAlarmLog, _
                             iButton.LowTempAlarm, iButton.HighTempAlarm, iButton.LowHumidityAlarm, iButton.HighHumidityAlarm, _
                             iButton.ButtonId, iButton.HighTempAlarmEnabled, iButton.LowTempAlarmEnabled,
                             iButton.HighHumidAlarmEnabled, iButton.LowHumidAlarmEnabled)
@@ -602,8 +602,10 @@ Partial Public Class GraphDisplayDesign
         End While
     End Sub
 
-    Private Function getAxesCursors(ByVal axis As NAxis, ByVal cursorName As String) As NDataCursorTool
-        For Each axesCursor As NDataCursorTool In axis.Cursors
+    Private Function getAxesCursors(ByVal axis As NAxis, ByVal cursorName As String) As NAxisCursor
+        ' An axis holds at most the one unnamed cursor that setupTempHumDataCursor adds, so the first
+        ' is the one asked for.
+        For Each axesCursor As NAxisCursor In axis.Cursors
             Return axesCursor
         Next
         Return Nothing

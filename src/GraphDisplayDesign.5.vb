@@ -86,7 +86,7 @@ Partial Public Class GraphDisplayDesign
 
         ' With no data, all options are disabled and the colour buttons turn grey so no stale
         ' colour is shown.
-        If DataArray Is Nothing Then
+        If DataArray Is Nothing OrElse DataArray.Length = 0 Then
 
             cbTemperature.Enabled = False
             cbHumidity.Enabled = False
@@ -202,8 +202,9 @@ Partial Public Class GraphDisplayDesign
     End Sub
 
     ''' <summary>
-    ''' Each action below follows the same pattern. The progress bar is shown on the UI thread, the
-    ''' work runs on a new BackgroundWorker, and RunWorkerCompleted hides the bar again.
+    ''' Each action below follows the same pattern. The progress bar is shown on the UI thread, a
+    ''' new BackgroundWorker hands the work back to the UI thread, which alone may touch the controls
+    ''' and the chart, and RunWorkerCompleted hides the bar again and throws any error of the work.
     ''' </summary>
     Private Sub btnReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReset.Click
         Me.OsProgressBar1.Visible = True
@@ -214,11 +215,12 @@ Partial Public Class GraphDisplayDesign
     End Sub 'btnReset_Click
 
     Private Sub resetAll_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        resetAll()
+        Invoke(New MethodInvoker(AddressOf resetAll))
     End Sub
 
     Private Sub resetAll_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         Me.OsProgressBar1.Visible = False
+        If e.Error IsNot Nothing Then Throw e.Error
     End Sub
 
     ''' <summary>
@@ -257,11 +259,12 @@ Partial Public Class GraphDisplayDesign
     End Sub
 
     Private Sub showTemperature_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        showTemperature()
+        Invoke(New MethodInvoker(AddressOf showTemperature))
     End Sub
 
     Private Sub showTemperature_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         Me.OsProgressBar1.Visible = False
+        If e.Error IsNot Nothing Then Throw e.Error
     End Sub
 
     ''' <summary>
@@ -310,11 +313,12 @@ Partial Public Class GraphDisplayDesign
     End Sub 'cbTempAlarm_CheckedChanged
 
     Private Sub showTempAlarm_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        showTempAlarm()
+        Invoke(New MethodInvoker(AddressOf showTempAlarm))
     End Sub
 
     Private Sub showTempAlarm_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         Me.OsProgressBar1.Visible = False
+        If e.Error IsNot Nothing Then Throw e.Error
     End Sub
 
     ' Show or hide the temp alarm limit lines.
@@ -370,11 +374,12 @@ Partial Public Class GraphDisplayDesign
     End Sub 'cbTempAverage_CheckedChanged
 
     Private Sub showAverageTemp_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        showAverageTemp()
+        Invoke(New MethodInvoker(AddressOf showAverageTemp))
     End Sub
 
     Private Sub showAverageTemp_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         Me.OsProgressBar1.Visible = False
+        If e.Error IsNot Nothing Then Throw e.Error
     End Sub
 
     ' Show or hide the average temp line.
@@ -425,11 +430,12 @@ Partial Public Class GraphDisplayDesign
     End Sub 'btnTempColor_Click
 
     Private Sub changeTempColor_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        changeTempColor()
+        Invoke(New MethodInvoker(AddressOf changeTempColor))
     End Sub
 
     Private Sub changeTempColor_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         Me.OsProgressBar1.Visible = False
+        If e.Error IsNot Nothing Then Throw e.Error
     End Sub
 
     ''' <summary>
@@ -471,11 +477,12 @@ Partial Public Class GraphDisplayDesign
     End Sub 'btnTempAlarmColor_Click
 
     Private Sub changeTempAlarmColorMin_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        changeTempAlarmColorMin()
+        Invoke(New MethodInvoker(AddressOf changeTempAlarmColorMin))
     End Sub
 
     Private Sub changeTempAlarmColorMin_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         Me.OsProgressBar1.Visible = False
+        If e.Error IsNot Nothing Then Throw e.Error
     End Sub
 
     Private Sub changeTempAlarmColorMin()
@@ -511,11 +518,12 @@ Partial Public Class GraphDisplayDesign
     End Sub 'btnTempAlarmColorMax_Click
 
     Private Sub changeTempAlarmColorMax_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        changeTempAlarmColorMax()
+        Invoke(New MethodInvoker(AddressOf changeTempAlarmColorMax))
     End Sub
 
     Private Sub changeTempAlarmColorMax_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         Me.OsProgressBar1.Visible = False
+        If e.Error IsNot Nothing Then Throw e.Error
     End Sub
 
     Private Sub changeTempAlarmColorMax()
@@ -549,11 +557,12 @@ Partial Public Class GraphDisplayDesign
     End Sub 'btnTempAverageColor_Click
 
     Private Sub changeTempAverageColor_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        changeTempAverageColor()
+        Invoke(New MethodInvoker(AddressOf changeTempAverageColor))
     End Sub
 
     Private Sub changeTempAverageColor_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         Me.OsProgressBar1.Visible = False
+        If e.Error IsNot Nothing Then Throw e.Error
     End Sub
 
     Private Sub changeTempAverageColor()
@@ -586,11 +595,12 @@ Partial Public Class GraphDisplayDesign
     End Sub 'cbHumidity_CheckedChanged
 
     Private Sub showHumidity_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        showHumidity()
+        Invoke(New MethodInvoker(AddressOf showHumidity))
     End Sub
 
     Private Sub showHumidity_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         Me.OsProgressBar1.Visible = False
+        If e.Error IsNot Nothing Then Throw e.Error
     End Sub
 
     ''' <summary>
@@ -618,7 +628,7 @@ Partial Public Class GraphDisplayDesign
                 series.Visible = True
             Else
                 'Add Series
-                If Not graphData.TempArray Is Nothing Then
+                If Not graphData.HumidArray Is Nothing Then
                     ' A new humidity series takes its colour from btnHumidColor.
                     Me.addLineSeries(graphData, "Hum", Me.btnHumidColor.BackColor)
                 End If
@@ -637,11 +647,12 @@ Partial Public Class GraphDisplayDesign
     End Sub
 
     Private Sub showHumidityAlarm_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        showHumidityAlarm()
+        Invoke(New MethodInvoker(AddressOf showHumidityAlarm))
     End Sub
 
     Private Sub showHumidityAlarm_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         Me.OsProgressBar1.Visible = False
+        If e.Error IsNot Nothing Then Throw e.Error
     End Sub
 
     ''' <summary>
@@ -695,11 +706,12 @@ Partial Public Class GraphDisplayDesign
     End Sub
 
     Private Sub showAverageHumidity_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        showAverageHumidity()
+        Invoke(New MethodInvoker(AddressOf showAverageHumidity))
     End Sub
 
     Private Sub showAverageHumidity_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         Me.OsProgressBar1.Visible = False
+        If e.Error IsNot Nothing Then Throw e.Error
     End Sub
 
     ''' <summary>

@@ -25,13 +25,15 @@ Partial Public Class GraphDisplayDesign
     End Sub
 
     Private Sub changeHumidityColour_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        changeHumidityColour()
+        Invoke(New MethodInvoker(AddressOf changeHumidityColour))
     End Sub
 
     Private Sub changeHumidityColour_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         ' The progress bar shown in the click handler is hidden here once the worker finishes.
-        ' RunWorkerCompleted is raised even when DoWork threw.
+        ' RunWorkerCompleted is raised even when DoWork threw; its error is thrown again here, on
+        ' the UI thread, so that it reaches the error window.
         OsProgressBar1.Visible = False
+        If e.Error IsNot Nothing Then Throw e.Error
     End Sub
 
     Private Sub changeHumidityColour()
@@ -69,11 +71,12 @@ Partial Public Class GraphDisplayDesign
     End Sub
 
     Private Sub changeHumidityAlarmColourMin_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        changeHumidityAlarmColourMin()
+        Invoke(New MethodInvoker(AddressOf changeHumidityAlarmColourMin))
     End Sub
 
     Private Sub changeHumidityAlarmColourMin_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         OsProgressBar1.Visible = False
+        If e.Error IsNot Nothing Then Throw e.Error
     End Sub
 
     Private Sub changeHumidityAlarmColourMin()
@@ -106,11 +109,12 @@ Partial Public Class GraphDisplayDesign
     End Sub
 
     Private Sub changeHumidityAlarmColourMax_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        changeHumidityAlarmColourMax()
+        Invoke(New MethodInvoker(AddressOf changeHumidityAlarmColourMax))
     End Sub
 
     Private Sub changeHumidityAlarmColourMax_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         OsProgressBar1.Visible = False
+        If e.Error IsNot Nothing Then Throw e.Error
     End Sub
 
     Private Sub changeHumidityAlarmColourMax()
@@ -143,11 +147,12 @@ Partial Public Class GraphDisplayDesign
 
 
     Private Sub changeAverageHumidityColour_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        changeAverageHumidityColour()
+        Invoke(New MethodInvoker(AddressOf changeAverageHumidityColour))
     End Sub
 
     Private Sub changeAverageHumidityColour_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         OsProgressBar1.Visible = False
+        If e.Error IsNot Nothing Then Throw e.Error
     End Sub
 
     Private Sub changeAverageHumidityColour()
@@ -177,11 +182,12 @@ Partial Public Class GraphDisplayDesign
     End Sub
 
     Private Sub showHistogram_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        showHistogram()
+        Invoke(New MethodInvoker(AddressOf showHistogram))
     End Sub
 
     Private Sub showHistogram_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         OsProgressBar1.Visible = False
+        If e.Error IsNot Nothing Then Throw e.Error
     End Sub
 
     Private Sub showHistogram()
@@ -252,11 +258,12 @@ Partial Public Class GraphDisplayDesign
 
 
     Private Sub changeHistogramColour_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        changeHistogramColour()
+        Invoke(New MethodInvoker(AddressOf changeHistogramColour))
     End Sub
 
     Private Sub changeHistogramColour_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         OsProgressBar1.Visible = False
+        If e.Error IsNot Nothing Then Throw e.Error
     End Sub
 
     Private Sub changeHistogramColour()
@@ -276,12 +283,13 @@ Partial Public Class GraphDisplayDesign
     End Sub
 
     Private Sub datagrid_display_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        datagrid_display()
+        Invoke(New MethodInvoker(AddressOf datagrid_display))
     End Sub
 
     Private Sub datagrid_display_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
 
         OsProgressBar1.Visible = False
+        If e.Error IsNot Nothing Then Throw e.Error
     End Sub
 
     Public Sub datagrid_display()
@@ -345,7 +353,7 @@ Partial Public Class GraphDisplayDesign
             dgDataReadings.CaptionText = "Data Display"
 
             ' If it is a reading data set
-            If .TimeArray IsNot Nothing Then
+            If .TempArray IsNot Nothing Then
                 For temploop As Integer = 0 To (.TimeArray.Length - 1)
                     'Create a new row
                     Dim Row_datagrid As DataRow = dtDataSet.NewRow
@@ -364,13 +372,13 @@ Partial Public Class GraphDisplayDesign
                     'add the row to the dataset
                     dtDataSet.Rows.Add(Row_datagrid)
                 Next
-            Else 'If it is a alarm/start/stop dataset
+            Else 'If it is a dataset without temperatures
                 For temploop As Integer = 0 To (.TimeArray.Length - 1)
                     'Create a new row    
                     Dim Row_datagrid As DataRow = dtDataSet.NewRow
                     'Fill in the Row
-                    Row_datagrid.Item("Date & Time") = .HumidArray(temploop)
-                    If .TimeArray IsNot Nothing Then
+                    Row_datagrid.Item("Date & Time") = .TimeArray(temploop)
+                    If .TempArray IsNot Nothing Then
                         Row_datagrid.Item("Temperature") = Format(.TempArray(temploop), "n2")
                     Else
                         Row_datagrid.Item("Temperature") = ""
@@ -430,11 +438,12 @@ Partial Public Class GraphDisplayDesign
     End Sub
 
     Private Sub removeDataset_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        removeDataset()
+        Invoke(New MethodInvoker(AddressOf removeDataset))
     End Sub
 
     Private Sub removeDataset_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         OsProgressBar1.Visible = False
+        If e.Error IsNot Nothing Then Throw e.Error
     End Sub
 
     Private Sub removeDataset()
@@ -491,11 +500,12 @@ Partial Public Class GraphDisplayDesign
     End Sub
 
     Private Sub insertDataset_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        insertDataset()
+        Invoke(New MethodInvoker(AddressOf insertDataset))
     End Sub
 
     Private Sub insertDataset_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         OsProgressBar1.Visible = False
+        If e.Error IsNot Nothing Then Throw e.Error
     End Sub
 
     Private Sub insertDataset()
@@ -555,6 +565,7 @@ Partial Public Class GraphDisplayDesign
         ' splits into one empty field and matches no key.
         Dim record As String = strmReader.ReadLine
         type = "NONE"
+        Try
         While (Not record Is Nothing)
 
             ' Each line is split on every comma, so field 1 holds only the text up to the next
@@ -661,13 +672,15 @@ Partial Public Class GraphDisplayDesign
             End If
             record = strmReader.ReadLine
         End While
-        strmReader.Close()
+        Finally
+            strmReader.Close()
+        End Try
 
         ' type stays "NONE" when the file has no Type line, and then neither list below is built.
         i = 0
         If type = "DS1921" Then
             TempList.Clear()
-            TempMax = TempHist(1) - TempHist(0)
+            If TempHist IsNot Nothing AndAlso TempHist.Length > 1 Then TempMax = TempHist(1) - TempHist(0)
             If TempHist IsNot Nothing Then
                 For i = 0 To (TempHist.Length - 1)
                     ' Each histogram bin becomes text of the form "temperature: count", formatted
@@ -695,12 +708,13 @@ Partial Public Class GraphDisplayDesign
         Directory.SetCurrentDirectory(currentdir)
         ' Store the data
         Dim graph As New Common.GraphData(customDesc, type, MissionStart, _
-                                          TempSampleRate, Temp, HumidRecord, TempHist, TempCount, DateTime2, _
+                                          TempSampleRate, Temp, HumidRecord, TempHist, TempCount, If(DateTime2, DateTime), _
                                           TempAlarms, TempALo, TempAHi, HumidALo, HumidAHi, _
                                           serial, TempAHiflag, TempALoflag, HumidAHiflag, HumidALoflag)
         ' The GraphData above receives DateTime2, the temperature timestamps, as its only time
-        ' list. The grid later pairs HumidArray(i) with TimeArray(i) by index, so the humidity
-        ' readings must line up with the temperature readings.
+        ' list, or DateTime, the humidity timestamps, when the file has no temperatures. The grid
+        ' later pairs HumidArray(i) with TimeArray(i) by index, so the humidity readings must line
+        ' up with the temperature readings.
         graph.TempAverageDisplay(False)
         graph.TempAlarmDisplay(False)
         graph.HumidAverageDisplay(False)
@@ -753,10 +767,11 @@ Partial Public Class GraphDisplayDesign
     End Sub
 
     Private Sub alarmLogReport_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        alarmLogReport()
+        Invoke(New MethodInvoker(AddressOf alarmLogReport))
     End Sub
 
     Private Sub alarmLogReport_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         OsProgressBar1.Visible = False
+        If e.Error IsNot Nothing Then Throw e.Error
     End Sub
 End Class

@@ -118,7 +118,8 @@ Partial Public Class GraphDisplayDesign
     End Sub
 
     ''' <summary>
-    ''' The report is built on a BackgroundWorker while the progress bar is shown.
+    ''' The report is built while the progress bar is shown: a BackgroundWorker hands the work to
+    ''' the UI thread, which alone may read the controls and show the preview.
     ''' </summary>
     Private Sub btnPrintTabularReport_Click(sender As Object, e As EventArgs) Handles btnPrintTabularReport.Click
         OsProgressBar1.Visible = True
@@ -132,15 +133,16 @@ Partial Public Class GraphDisplayDesign
     End Sub
 
     Private Sub tabularReport_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
-        tabularReport()
+        Invoke(New MethodInvoker(AddressOf tabularReport))
     End Sub
 
     ''' <summary>
-    ''' This runs whether tabularReport finished or threw, because e.Error is not examined. The bar
-    ''' is hidden either way.
+    ''' This runs whether tabularReport finished or threw. The bar is hidden either way, and an
+    ''' error is thrown again on the UI thread so that it reaches the error window.
     ''' </summary>
     Private Sub tabularReport_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
         OsProgressBar1.Visible = False
+        If e.Error IsNot Nothing Then Throw e.Error
     End Sub
 
     ''' <summary>
@@ -162,7 +164,7 @@ Partial Public Class GraphDisplayDesign
         readingTable.Columns.Add("Temperature")
         readingTable.Columns.Add("Humidity")
 
-        If graphData.TimeArray IsNot Nothing Then
+        If graphData.TempArray IsNot Nothing Then
             For i = 0 To graphData.TimeArray.Length - 1
                 ' Both ends of the range are inclusive. A reading stamped exactly at the end item
                 ' is listed.
@@ -193,7 +195,7 @@ Partial Public Class GraphDisplayDesign
                     dbReading("ReadingDate") = graphData.TimeArray(i)
 
 
-                    If graphData.TimeArray IsNot Nothing Then
+                    If graphData.TempArray IsNot Nothing Then
                         dbReading("Temperature") = Format(graphData.TempArray(i), "n2")
                     Else
                         dbReading("Temperature") = ""
@@ -296,11 +298,12 @@ Partial Public Class GraphDisplayDesign
     End Sub
 
     Private Sub graphReport_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
-        graphReport()
+        Invoke(New MethodInvoker(AddressOf graphReport))
     End Sub
 
     Private Sub graphReport_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
         OsProgressBar1.Visible = False
+        If e.Error IsNot Nothing Then Throw e.Error
     End Sub
 
     ''' <summary>
@@ -408,11 +411,12 @@ Partial Public Class GraphDisplayDesign
     End Sub
 
     Private Sub changeDataset_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
-        changeDataset()
+        Invoke(New MethodInvoker(AddressOf changeDataset))
     End Sub
 
     Private Sub changeDataset_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
         OsProgressBar1.Visible = False
+        If e.Error IsNot Nothing Then Throw e.Error
     End Sub
 
     ''' <summary>
@@ -461,11 +465,12 @@ Partial Public Class GraphDisplayDesign
     End Sub
 
     Private Sub changeStartDate_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
-        changeStartDate()
+        Invoke(New MethodInvoker(AddressOf changeStartDate))
     End Sub
 
     Private Sub changeStartDate_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
         OsProgressBar1.Visible = False
+        If e.Error IsNot Nothing Then Throw e.Error
     End Sub
 
     Private Sub changeStartDate()
@@ -509,11 +514,12 @@ Partial Public Class GraphDisplayDesign
     End Sub
 
     Private Sub changeEndDate_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
-        changeEndDate()
+        Invoke(New MethodInvoker(AddressOf changeEndDate))
     End Sub
 
     Private Sub changeEndDate_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
         OsProgressBar1.Visible = False
+        If e.Error IsNot Nothing Then Throw e.Error
     End Sub
 
     Private Sub changeEndDate()
@@ -592,7 +598,7 @@ Partial Public Class GraphDisplayDesign
         ms = New MemoryStream
         bm.Save(ms, Imaging.ImageFormat.Jpeg)
         Dim temp() As Byte
-        temp = ms.GetBuffer
+        temp = ms.ToArray
         bm.Dispose()
         ms.Close()
         Return temp
@@ -607,7 +613,7 @@ Partial Public Class GraphDisplayDesign
         ms = New MemoryStream
         bm.Save(ms, Imaging.ImageFormat.Png)
         Dim temp() As Byte
-        temp = ms.GetBuffer
+        temp = ms.ToArray
         bm.Dispose()
         ms.Close()
         Return temp
@@ -621,7 +627,8 @@ Partial Public Class GraphDisplayDesign
         Dim bm As New Bitmap(736, 336, PixelFormat.Format32bppPArgb)
         nccGraph.ImageExporter.SaveToStream(ms, NImageFormat.CreateImageFormat("image/jpeg"))
         Dim temp() As Byte
-        temp = ms.GetBuffer
+        temp = ms.ToArray
+        bm.Dispose()
         ms.Close()
         Return temp
     End Function

@@ -7,13 +7,14 @@ Imports PerpetuumSoft.Reporting.DOM
 ''' </summary>
 Public Class PrintedReportTests
 
-    Friend Const DS1923 As String = "E50000000A6B7C41", Saved As String = "1A0000004E5F6021", DS1921 As String = "3C0000001F2E4D21", Quiet1921 As String = "5A0000002B3C4D21", Lab1922 As String = "7100000004D3C241"
+    Friend Const DS1923 As String = "E50000000A6B7C41", Saved As String = "1A0000004E5F6021", DS1921 As String = "3C0000001F2E4D21", Quiet1921 As String = "5A0000002B3C4D21", Lab1922 As String = "7100000004D3C241", Humid1923 As String = "2B0000000C1D2E41"
     Friend Shared ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "ReportsTests")
     Friend Shared ReadOnly SavedFile As String = Path.Combine(Folder, "saved1921.sbd")
     Private Shared shown As Document
 
     ' Writes the bus (ended missions: a DS1923 whose low temperature limit is 0, two DS1921 at 10 minutes with limits
-    ' 2 and 8 °C, one with a high and a low alarm of two samples each, one without alarms, and a DS1922L with one low alarm), a saved DS1921 file with two
+    ' 2 and 8 °C, one with a high and a low alarm of two samples each, one without alarms, a DS1922L with one low alarm and a DS1923 that logged
+    ' only humidity), a saved DS1921 file with two
     ' alarms, the scale, evaluation day 1 and the report templates, for these tests and ReportsWindowTests.
     Friend Shared Sub Prepare(Optional ByVal scale As String = "C")
         Directory.CreateDirectory(Folder)
@@ -23,7 +24,8 @@ Public Class PrintedReportTests
             "|humidity_high_enabled=1|samples=18/55 18.5/57 19.5/61 21/63 22/58 22.5/52|[logger]|type=DS1921|address=" & DS1921 & ended &
             "|mission_start=2026-11-30 08:00:00|samples=4.5 5 6 8.5 9 7 5 3 1.5 1 2.5 4|[logger]|type=DS1921|address=" & Quiet1921 & ended &
             "|mission_start=2026-12-01 09:00:00|samples=4 5 5 6|[logger]|type=DS1922L|address=" & Lab1922 & "|mission_start=2026-12-10 14:30:00|sample_rate=300" &
-            "|temp_low_alarm=2|temp_low_enabled=1|temp_resolution=0.0625|samples=4.125 1.875 2.0625").Split("|"c))
+            "|temp_low_alarm=2|temp_low_enabled=1|temp_resolution=0.0625|samples=4.125 1.875 2.0625|[logger]|type=DS1923|address=" & Humid1923 &
+            "|mission_start=2026-12-12 06:00:00|sample_rate=900|temp_channel=0|samples=20/55 20/57 20/61").Split("|"c))
         Environment.SetEnvironmentVariable("PELRILIO_BUS", bus)
         File.WriteAllLines(SavedFile, ("Serial," & Saved & "|Type,DS1921|MissionStart,2026/11/01 08:00:00|TempAlarmHigh,8|TempAlarmLow,2" &
             "|CustomDesc,Freezer|TempSampleRate,10|Temp,2026/11/01 08:00:00,4|Temp,2026/11/01 08:10:00,9|Temp,2026/11/01 08:20:00,1" &
@@ -134,6 +136,19 @@ Public Class PrintedReportTests
     Public Sub TabularReportShowsALoneAlarmLineWithABlankDuration()
         Prepare()
         ReportsWindowTests.InReports(Lab1922, Sub(g) Assert.Equal({"Low Alarm Triggered|"}, Rows(Print(g, g.btnPrintTabularReport), 0)), Keep)
+    End Sub
+
+    <Fact>
+    Public Sub ALoggerThatLoggedOnlyHumidityShowsItsLineTableAndTabularReport()
+        Prepare()
+        ReportsWindowTests.InReports(Humid1923, Sub(g)
+            Dim t() As Date = g.DataArray(0).TimeArray
+            Assert.Equal(3, g.nccGraph.Charts(0).Series.Single().Values.Count)
+            g.tcData.SelectedTab = g.tpTables
+            Dim expected() As String = {t(0) & "||55.20", t(1) & "||57.00", t(2) & "||61.20"}
+            Assert.Equal(expected, CType(g.dgDataReadings.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)))
+            Assert.Equal(expected, Rows(Print(g, g.btnPrintTabularReport), 1))
+        End Sub, Keep)
     End Sub
 
     <Fact>

@@ -24,13 +24,19 @@ Public Class ReportsWindowTests
                     f.Close()
                 End Try
             End Sub
-        Using m As New MainFormDesign, dialogs As New Dialogs({CObj(window)}.Concat(answers).ToArray())
-            m.Show()
-            m.btnRefresh.PerformClick()
-            m.cbButtons.SelectedItem = address
-            m.btnGo.PerformClick()
-            m.btnGraphDisplay.PerformClick()
-        End Using
+        ' The window's work must reach its controls from their own thread: Mono then throws on any other.
+        Control.CheckForIllegalCrossThreadCalls = True
+        Try
+            Using m As New MainFormDesign, dialogs As New Dialogs({CObj(window)}.Concat(answers).ToArray())
+                m.Show()
+                m.btnRefresh.PerformClick()
+                m.cbButtons.SelectedItem = address
+                m.btnGo.PerformClick()
+                m.btnGraphDisplay.PerformClick()
+            End Using
+        Finally
+            Control.CheckForIllegalCrossThreadCalls = False
+        End Try
         Assert.True(opened)
     End Sub
 
@@ -172,6 +178,9 @@ Public Class ReportsWindowTests
     <Fact>
     Public Sub DatasetListFollowsRemovalsDownToEmptyAndInsertsAgain()
         PrintedReportTests.Prepare()
+        ' The saved file again, with a histogram of one bin.
+        Dim oneBin As String = Path.Combine(PrintedReportTests.Folder, "onebin.sbd")
+        File.WriteAllLines(oneBin, File.ReadAllLines(SavedFile).Where(Function(l) Not l.StartsWith("TempHist,") OrElse l.StartsWith("TempHist,0.75")))
         InReports(DS1923, Sub(g)
             Act(g, Sub() g.btnInsertDataset.PerformClick(), Sub() g.cbGraphData.SelectedIndex = 0, Sub() g.btnRemoveDataSet.PerformClick())
             Assert.Equal({Saved & " Freezer"}, g.cbGraphData.Items.Cast(Of String)())
@@ -185,7 +194,8 @@ Public Class ReportsWindowTests
             Assert.Equal({Saved & " Freezer"}, g.cbGraphData.Items.Cast(Of String)())
             Assert.True(g.cbTemperature.Enabled)
             Assert.Equal({4.0, 9, 1, 5}, Values(g, Saved & "Temp"))
-        End Sub, Choose(SavedFile), Choose(SavedFile))
+            Assert.Equal({0.75}, g.DataArray(0).HistArray)
+        End Sub, Choose(SavedFile), Choose(oneBin))
     End Sub
 
     <Fact>
