@@ -566,112 +566,112 @@ Partial Public Class GraphDisplayDesign
         Dim record As String = strmReader.ReadLine
         type = "NONE"
         Try
-        While (Not record Is Nothing)
+            While (Not record Is Nothing)
 
-            ' Each line is split on every comma, so field 1 holds only the text up to the next
-            ' comma. A description or serial that contains a comma is cut short.
-            Dim recordparse As String() = record.Split(",")
+                ' Each line is split on every comma, so field 1 holds only the text up to the next
+                ' comma. A description or serial that contains a comma is cut short.
+                Dim recordparse As String() = record.Split(",")
 
-            If recordparse(0) = "Type" Then ' The datatype will always come first
-                type = recordparse(1)
-            End If
-            If recordparse(0) = "Description" Then
-                desc = recordparse(1)
-            End If
-            If recordparse(0) = "Serial" Then
-                serial = recordparse(1)
-            End If
-            If recordparse(0) = "TempAlarmEnabled" Then
-                ' CBool, CDbl, CInt and CDate parse using the current culture. They throw
-                ' InvalidCastException on text they cannot convert, which aborts the whole load.
-                TempAEnable = CBool(recordparse(1))
-            End If
-            If recordparse(0) = "TempAlarmHigh" Then
-                TempAHi = CDbl(recordparse(1))
-                ' The flag records that the key appeared at all, so a limit of 0 in the file can
-                ' be told apart from no limit.
-                TempAHiflag = True
-            End If
-            If recordparse(0) = "TempAlarmLow" Then
-                TempALo = CDbl(recordparse(1))
-                TempALoflag = True
-            End If
-            If recordparse(0) = "HumidAlarmEnabled" Then
-                HumidAEnable = CBool(recordparse(1))
-            End If
-            If recordparse(0) = "HumidAlarmHigh" Then
-                HumidAHi = CDbl(recordparse(1))
-                HumidAHiflag = True
-            End If
-            If recordparse(0) = "HumidAlarmLow" Then
-                HumidALo = CDbl(recordparse(1))
-                HumidALoflag = True
-            End If
-            If recordparse(0) = "CustomDesc" Then
-                customDesc = recordparse(1)
-            End If
-            If recordparse(0) = "TempSampleRate" Then
-                TempSampleRate = CInt(recordparse(1))
-            End If
-            If recordparse(0) = "MissionStart" Then
-                MissionStart = CDate(recordparse(1))
-            End If
-            ' A Temp line carries a timestamp in field 1 and the reading in field 2. Both arrays
-            ' grow together by one element per line, so Temp(i) belongs to DateTime2(i); three
-            ' Temp lines give two arrays of length 3.
-            If recordparse(0) = "Temp" Then
-                If DateTime2 Is Nothing Then
-                    ReDim DateTime2(0)
-                Else
-                    ReDim Preserve DateTime2(DateTime2.GetUpperBound(0) + 1)
+                If recordparse(0) = "Type" Then ' The datatype will always come first
+                    type = recordparse(1)
                 End If
-                DateTime2(DateTime2.Length - 1) = CDate(recordparse(1))
-                If Temp Is Nothing Then
-                    ReDim Temp(0)
-                Else
-                    ReDim Preserve Temp(Temp.GetUpperBound(0) + 1)
+                If recordparse(0) = "Description" Then
+                    desc = recordparse(1)
                 End If
-                Temp(Temp.Length - 1) = CDbl(recordparse(2))
-            End If
-            If recordparse(0) = "Humidity" Then
-                If DateTime Is Nothing Then
-                    ReDim DateTime(0)
-                Else
-                    ReDim Preserve DateTime(DateTime.GetUpperBound(0) + 1)
+                If recordparse(0) = "Serial" Then
+                    serial = recordparse(1)
                 End If
-                DateTime(DateTime.Length - 1) = CDate(recordparse(1))
-                If HumidRecord Is Nothing Then
-                    ReDim HumidRecord(0)
-                Else
-                    ReDim Preserve HumidRecord(HumidRecord.GetUpperBound(0) + 1)
+                If recordparse(0) = "TempAlarmEnabled" Then
+                    ' CBool, CDbl, CInt and CDate parse using the current culture. They throw
+                    ' InvalidCastException on text they cannot convert, which aborts the whole load.
+                    TempAEnable = CBool(recordparse(1))
                 End If
-                HumidRecord(HumidRecord.Length - 1) = CDbl(recordparse(2))
-            End If
-            ' A TempHist line gives a bin value in field 1 and its count in field 2, kept at
-            ' matching indexes in TempHist and TempCount.
-            If recordparse(0) = "TempHist" Then
-                If TempHist Is Nothing Then
-                    ReDim TempHist(0)
-                Else
-                    ReDim Preserve TempHist(TempHist.GetUpperBound(0) + 1)
+                If recordparse(0) = "TempAlarmHigh" Then
+                    TempAHi = CDbl(recordparse(1))
+                    ' The flag records that the key appeared at all, so a limit of 0 in the file can
+                    ' be told apart from no limit.
+                    TempAHiflag = True
                 End If
-                TempHist(TempHist.Length - 1) = CDbl(recordparse(1))
-                If TempCount Is Nothing Then
-                    ReDim TempCount(0)
-                Else
-                    ReDim Preserve TempCount(TempCount.GetUpperBound(0) + 1)
+                If recordparse(0) = "TempAlarmLow" Then
+                    TempALo = CDbl(recordparse(1))
+                    TempALoflag = True
                 End If
-                TempCount(TempCount.Length - 1) = CInt(recordparse(2))
-            End If
-            ' Alarm entries keep only field 1, as text.
-            If recordparse(0) = "TempAlarm" Then
-                TempAlarms.Add(recordparse(1))
-            End If
-            If recordparse(0) = "HumidityAlarm" Then
-                HumidAlarms.Add(recordparse(1))
-            End If
-            record = strmReader.ReadLine
-        End While
+                If recordparse(0) = "HumidAlarmEnabled" Then
+                    HumidAEnable = CBool(recordparse(1))
+                End If
+                If recordparse(0) = "HumidAlarmHigh" Then
+                    HumidAHi = CDbl(recordparse(1))
+                    HumidAHiflag = True
+                End If
+                If recordparse(0) = "HumidAlarmLow" Then
+                    HumidALo = CDbl(recordparse(1))
+                    HumidALoflag = True
+                End If
+                If recordparse(0) = "CustomDesc" Then
+                    customDesc = recordparse(1)
+                End If
+                If recordparse(0) = "TempSampleRate" Then
+                    TempSampleRate = CInt(recordparse(1))
+                End If
+                If recordparse(0) = "MissionStart" Then
+                    MissionStart = CDate(recordparse(1))
+                End If
+                ' A Temp line carries a timestamp in field 1 and the reading in field 2. Both arrays
+                ' grow together by one element per line, so Temp(i) belongs to DateTime2(i); three
+                ' Temp lines give two arrays of length 3.
+                If recordparse(0) = "Temp" Then
+                    If DateTime2 Is Nothing Then
+                        ReDim DateTime2(0)
+                    Else
+                        ReDim Preserve DateTime2(DateTime2.GetUpperBound(0) + 1)
+                    End If
+                    DateTime2(DateTime2.Length - 1) = CDate(recordparse(1))
+                    If Temp Is Nothing Then
+                        ReDim Temp(0)
+                    Else
+                        ReDim Preserve Temp(Temp.GetUpperBound(0) + 1)
+                    End If
+                    Temp(Temp.Length - 1) = CDbl(recordparse(2))
+                End If
+                If recordparse(0) = "Humidity" Then
+                    If DateTime Is Nothing Then
+                        ReDim DateTime(0)
+                    Else
+                        ReDim Preserve DateTime(DateTime.GetUpperBound(0) + 1)
+                    End If
+                    DateTime(DateTime.Length - 1) = CDate(recordparse(1))
+                    If HumidRecord Is Nothing Then
+                        ReDim HumidRecord(0)
+                    Else
+                        ReDim Preserve HumidRecord(HumidRecord.GetUpperBound(0) + 1)
+                    End If
+                    HumidRecord(HumidRecord.Length - 1) = CDbl(recordparse(2))
+                End If
+                ' A TempHist line gives a bin value in field 1 and its count in field 2, kept at
+                ' matching indexes in TempHist and TempCount.
+                If recordparse(0) = "TempHist" Then
+                    If TempHist Is Nothing Then
+                        ReDim TempHist(0)
+                    Else
+                        ReDim Preserve TempHist(TempHist.GetUpperBound(0) + 1)
+                    End If
+                    TempHist(TempHist.Length - 1) = CDbl(recordparse(1))
+                    If TempCount Is Nothing Then
+                        ReDim TempCount(0)
+                    Else
+                        ReDim Preserve TempCount(TempCount.GetUpperBound(0) + 1)
+                    End If
+                    TempCount(TempCount.Length - 1) = CInt(recordparse(2))
+                End If
+                ' Alarm entries keep only field 1, as text.
+                If recordparse(0) = "TempAlarm" Then
+                    TempAlarms.Add(recordparse(1))
+                End If
+                If recordparse(0) = "HumidityAlarm" Then
+                    HumidAlarms.Add(recordparse(1))
+                End If
+                record = strmReader.ReadLine
+            End While
         Finally
             strmReader.Close()
         End Try
