@@ -1010,8 +1010,12 @@ Public Class iButton
             Me.WriteToUserData(Description)
             MessageBox.Show("New Mission Started")
         Catch ex As com.dalsemi.onewire.OneWireException
-            ' Stops any mission started above before the error is shown.
-            Me.ds1923.stopMission()
+            ' Stops any mission started above before the error is shown; a logger no longer on the
+            ' bus has none to stop.
+            Try
+                Me.ds1923.stopMission()
+            Catch stopEx As com.dalsemi.onewire.OneWireException
+            End Try
             Me.HandleError(ex, "Error Setting The Mission - Please Refresh Button List And Try Again.", ex.GetBaseException.ToString, ex.StackTrace)
             Exit Function
         End Try

@@ -105,6 +105,19 @@ Public Class LoggerTests
             Assert.Contains("Error Reading the OneWire Device", errorText)
         End Using
         Assert.Contains("not found on the 1-Wire bus", File.ReadAllText(errorLog))
+        ' Taken out while a mission is being set up: the error is shown, and no second one escapes.
+        WriteBus(Loggers)
+        Using m = Shown(), dialogs As New Dialogs(Sub(f)
+            WriteBus(Loggers(0))
+            f.DialogResult = DialogResult.Yes
+        End Sub, Sub(f)
+            errorText = String.Join("|", Texts(Dialogs.FindAll(Of Control)(f).ToArray()))
+            Dialogs.Click("Close")(f)
+        End Sub)
+            Pick(m, T23)
+            m.btnDS1923StartMission.PerformClick()
+            Assert.Contains("Error Setting The Mission", errorText)
+        End Using
     End Sub
 
     <Fact>
