@@ -24,145 +24,145 @@ Partial Public Class MainFormDesign
         ' This expects OpenFileDialog1 to already hold a chosen file, since OpenFile opens that
         ' selection.
         Dim fStream As IO.Stream = OpenFileDialog1.OpenFile
-        Dim sReader As New StreamReader(fStream)
-        Dim s As String = ""
-
-        s = sReader.ReadLine()
-
-        ' A file with no "Type" line keeps "NONE", so neither the DS1921 nor the DS1923 section is
-        ' shown.
-        iButton.ButtonType = "NONE"
-
-        Do While Not s Is Nothing
-            ' Each line is "Key,value" or "Key,value,value". A value holding a comma is cut at its
-            ' first comma. Key matching is exact and case-sensitive, and unknown keys are ignored.
-            Dim sLine() As String = s.Split(",")
-
-            If sLine(0) = "Type" Then
-                iButton.ButtonType = sLine(1)
-            End If
-
-            If sLine(0) = "Description" Then
-                iButton.ButtonDesc = sLine(1)
-            End If
-
-            If sLine(0) = "Serial" Then
-                iButton.ButtonId = sLine(1)
-            End If
-
-            If sLine(0) = "TempAlarmEnabled" Then
-                ' CBool, CDbl, CInt and CDate parse with the current culture, so the file's number
-                ' and date formats must match it.
-                iButton.isTempAlarmActive = CBool(sLine(1))
-            End If
-
-            If sLine(0) = "TempAlarmHigh" Then
-                iButton.HighTempAlarm = CDbl(sLine(1))
-                iButton.HighTempAlarmEnabled = True
-            End If
-
-            If sLine(0) = "TempAlarmLow" Then
-                iButton.LowTempAlarm = CDbl(sLine(1))
-                iButton.LowTempAlarmEnabled = True
-            End If
-
-            If sLine(0) = "HumidAlarmEnabled" Then
-                iButton.isHumidityAlarmActive = CBool(sLine(1))
-            End If
-
-            If sLine(0) = "HumidAlarmHigh" Then
-                iButton.HighHumidityAlarm = CDbl(sLine(1))
-                iButton.HighHumidAlarmEnabled = True
-            End If
-
-            If sLine(0) = "HumidAlarmLow" Then
-                iButton.LowHumidityAlarm = CDbl(sLine(1))
-                iButton.LowHumidAlarmEnabled = True
-            End If
-
-            If sLine(0) = "CustomDesc" Then
-                ' One "CustomDesc" line fills both the custom description and the data
-                ' description.
-                iButton.CustomDesc = sLine(1)
-                iButton.DataDescription = sLine(1)
-            End If
-
-            If sLine(0) = "TempSampleRate" Then
-                iButton.TempSampleRate = CInt(sLine(1))
-            End If
-
-            If sLine(0) = "MissionStart" Then
-                iButton.TempMissionStartDateTime = CDate(sLine(1))
-            End If
-
-            ' A "Temp" line carries a time and a reading. Both arrays grow by one together, so
-            ' index i in TempTimes pairs with index i in TempReadings.
-            If sLine(0) = "Temp" Then
-                'TempTimes
-                If iButton.TempTimes Is Nothing Then
-                    ' The first element is created only when the array is Nothing. An array
-                    ' already filled at load start would be appended to.
-                    ReDim iButton.TempTimes(0)
-                Else
-                    ReDim Preserve iButton.TempTimes(iButton.TempTimes.GetUpperBound(0) + 1)
-                End If
-                iButton.TempTimes(iButton.TempTimes.Length - 1) = CDate(sLine(1))
-
-                If iButton.TempReadings Is Nothing Then
-                    ReDim iButton.TempReadings(0)
-                Else
-                    ReDim Preserve iButton.TempReadings(iButton.TempReadings.GetUpperBound(0) + 1)
-                End If
-                iButton.TempReadings(iButton.TempReadings.Length - 1) = CDbl(sLine(2))
-
-            End If
-
-            If sLine(0) = "Humidity" Then
-                If iButton.HumidityTimes Is Nothing Then
-                    ReDim iButton.HumidityTimes(0)
-                Else
-                    ReDim Preserve iButton.HumidityTimes(iButton.HumidityTimes.GetUpperBound(0) + 1)
-                End If
-                iButton.HumidityTimes(iButton.HumidityTimes.Length - 1) = CDate(sLine(1))
-
-                If iButton.HumidityReadings Is Nothing Then
-                    ReDim iButton.HumidityReadings(0)
-                Else
-                    ReDim Preserve iButton.HumidityReadings(iButton.HumidityReadings.GetUpperBound(0) + 1)
-                End If
-                iButton.HumidityReadings(iButton.HumidityReadings.Length - 1) = CDbl(sLine(2))
-
-            End If
-
-            ' A "TempHist" line carries a bin temperature and its count, kept in the parallel
-            ' arrays HistTemps and HistCount.
-            If sLine(0) = "TempHist" Then
-                If iButton.HistTemps Is Nothing Then
-                    ReDim iButton.HistTemps(0)
-                Else
-                    ReDim Preserve iButton.HistTemps(iButton.HistTemps.GetUpperBound(0) + 1)
-                End If
-                iButton.HistTemps(iButton.HistTemps.Length - 1) = CDbl(sLine(1))
-                If iButton.HistCount Is Nothing Then
-                    ReDim iButton.HistCount(0)
-                Else
-                    ReDim Preserve iButton.HistCount(iButton.HistCount.GetUpperBound(0) + 1)
-                End If
-                iButton.HistCount(iButton.HistCount.Length - 1) = CInt(sLine(2))
-            End If
-
-            If sLine(0) = "TempAlarm" Then
-                ' Alarm lines are stored as the raw text after the first comma.
-                iButton.TempAlarmLog.Add(sLine(1))
-            End If
-
-            If sLine(0) = "HumidityAlarm" Then
-                iButton.HumidityAlarmLog.Add(sLine(1))
-            End If
+        Using sReader As New StreamReader(fStream)
+            Dim s As String = ""
 
             s = sReader.ReadLine()
-        Loop
-        sReader.Close()
+
+            ' A file with no "Type" line keeps "NONE", so neither the DS1921 nor the DS1923 section is
+            ' shown.
+            iButton.ButtonType = "NONE"
+
+            Do While Not s Is Nothing
+                ' Each line is "Key,value" or "Key,value,value". A value holding a comma is cut at its
+                ' first comma. Key matching is exact and case-sensitive, and unknown keys are ignored.
+                Dim sLine() As String = s.Split(",")
+
+                If sLine(0) = "Type" Then
+                    iButton.ButtonType = sLine(1)
+                End If
+
+                If sLine(0) = "Description" Then
+                    iButton.ButtonDesc = sLine(1)
+                End If
+
+                If sLine(0) = "Serial" Then
+                    iButton.ButtonId = sLine(1)
+                End If
+
+                If sLine(0) = "TempAlarmEnabled" Then
+                    ' CBool, CDbl, CInt and CDate parse with the current culture, so the file's number
+                    ' and date formats must match it.
+                    iButton.isTempAlarmActive = CBool(sLine(1))
+                End If
+
+                If sLine(0) = "TempAlarmHigh" Then
+                    iButton.HighTempAlarm = CDbl(sLine(1))
+                    iButton.HighTempAlarmEnabled = True
+                End If
+
+                If sLine(0) = "TempAlarmLow" Then
+                    iButton.LowTempAlarm = CDbl(sLine(1))
+                    iButton.LowTempAlarmEnabled = True
+                End If
+
+                If sLine(0) = "HumidAlarmEnabled" Then
+                    iButton.isHumidityAlarmActive = CBool(sLine(1))
+                End If
+
+                If sLine(0) = "HumidAlarmHigh" Then
+                    iButton.HighHumidityAlarm = CDbl(sLine(1))
+                    iButton.HighHumidAlarmEnabled = True
+                End If
+
+                If sLine(0) = "HumidAlarmLow" Then
+                    iButton.LowHumidityAlarm = CDbl(sLine(1))
+                    iButton.LowHumidAlarmEnabled = True
+                End If
+
+                If sLine(0) = "CustomDesc" Then
+                    ' One "CustomDesc" line fills both the custom description and the data
+                    ' description.
+                    iButton.CustomDesc = sLine(1)
+                    iButton.DataDescription = sLine(1)
+                End If
+
+                If sLine(0) = "TempSampleRate" Then
+                    iButton.TempSampleRate = CInt(sLine(1))
+                End If
+
+                If sLine(0) = "MissionStart" Then
+                    iButton.TempMissionStartDateTime = CDate(sLine(1))
+                End If
+
+                ' A "Temp" line carries a time and a reading. Both arrays grow by one together, so
+                ' index i in TempTimes pairs with index i in TempReadings.
+                If sLine(0) = "Temp" Then
+                    'TempTimes
+                    If iButton.TempTimes Is Nothing Then
+                        ' The first element is created only when the array is Nothing. An array
+                        ' already filled at load start would be appended to.
+                        ReDim iButton.TempTimes(0)
+                    Else
+                        ReDim Preserve iButton.TempTimes(iButton.TempTimes.GetUpperBound(0) + 1)
+                    End If
+                    iButton.TempTimes(iButton.TempTimes.Length - 1) = CDate(sLine(1))
+
+                    If iButton.TempReadings Is Nothing Then
+                        ReDim iButton.TempReadings(0)
+                    Else
+                        ReDim Preserve iButton.TempReadings(iButton.TempReadings.GetUpperBound(0) + 1)
+                    End If
+                    iButton.TempReadings(iButton.TempReadings.Length - 1) = CDbl(sLine(2))
+
+                End If
+
+                If sLine(0) = "Humidity" Then
+                    If iButton.HumidityTimes Is Nothing Then
+                        ReDim iButton.HumidityTimes(0)
+                    Else
+                        ReDim Preserve iButton.HumidityTimes(iButton.HumidityTimes.GetUpperBound(0) + 1)
+                    End If
+                    iButton.HumidityTimes(iButton.HumidityTimes.Length - 1) = CDate(sLine(1))
+
+                    If iButton.HumidityReadings Is Nothing Then
+                        ReDim iButton.HumidityReadings(0)
+                    Else
+                        ReDim Preserve iButton.HumidityReadings(iButton.HumidityReadings.GetUpperBound(0) + 1)
+                    End If
+                    iButton.HumidityReadings(iButton.HumidityReadings.Length - 1) = CDbl(sLine(2))
+
+                End If
+
+                ' A "TempHist" line carries a bin temperature and its count, kept in the parallel
+                ' arrays HistTemps and HistCount.
+                If sLine(0) = "TempHist" Then
+                    If iButton.HistTemps Is Nothing Then
+                        ReDim iButton.HistTemps(0)
+                    Else
+                        ReDim Preserve iButton.HistTemps(iButton.HistTemps.GetUpperBound(0) + 1)
+                    End If
+                    iButton.HistTemps(iButton.HistTemps.Length - 1) = CDbl(sLine(1))
+                    If iButton.HistCount Is Nothing Then
+                        ReDim iButton.HistCount(0)
+                    Else
+                        ReDim Preserve iButton.HistCount(iButton.HistCount.GetUpperBound(0) + 1)
+                    End If
+                    iButton.HistCount(iButton.HistCount.Length - 1) = CInt(sLine(2))
+                End If
+
+                If sLine(0) = "TempAlarm" Then
+                    ' Alarm lines are stored as the raw text after the first comma.
+                    iButton.TempAlarmLog.Add(sLine(1))
+                End If
+
+                If sLine(0) = "HumidityAlarm" Then
+                    iButton.HumidityAlarmLog.Add(sLine(1))
+                End If
+
+                s = sReader.ReadLine()
+            Loop
+        End Using
 
         'now display the info ready for maybe some more user checks and settings
         lblTempRange.Text = ""

@@ -190,6 +190,8 @@ Public Class MissionFileTests
     Public Sub FilesShowOnlyTheSectionsTheyHold()
         Prepare()
         Using m = NewMain()
+            ' A value that is no number stops the load; the file is closed all the same, so the next one can be written over it.
+            Assert.Throws(Of InvalidCastException)(Sub() LoadFile(m, "Type,DS1921", "TempAlarmHigh,warm"))
             ' Alarms off: no limits, no alarm list.
             LoadFile(m, "Type,DS1921", "TempAlarmEnabled,False", "---", "Temp" & At & "3", "---", "---", "TempHist,2.75,1", "TempHist,4.75,0", "---", "---")
             Assert.Equal("OFF 0 2", Joined(m.lblTempAlarmSet.Text & m.lblLowTempAlarm.Text & m.lblHighTempAlarm.Text, m.lbAlarms.Items.Count, m.lbHistogram.Items.Count))
