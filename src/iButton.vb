@@ -942,7 +942,7 @@ Public Class iButton
             Me.ds1923.startNewMission(1, 0, True, False, channelEnable)
             Do
                 Me.ds1923.loadMissionResults()
-                sampleCount = Me.ds1923.getMissionSampleCount(0)
+                sampleCount = Me.ds1923.getMissionSampleCount(If(EnableTemp, 0, 1))
                 If sampleCount > 0 Then
                     Exit Do
                 End If
