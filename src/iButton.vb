@@ -1065,27 +1065,30 @@ Public Class iButton
             'Exclusive access on 1-Wire
             Me.DefaultAdapter.beginExclusive(True)
 
-            'get the list of memory banks that this iButton supports
-            bankEnumeration = Me.ds1921.getMemoryBanks()
-            bankDescription = ""
-            Do While (bankEnumeration.hasMoreElements())
+            Try
+                'get the list of memory banks that this iButton supports
+                bankEnumeration = Me.ds1921.getMemoryBanks()
+                bankDescription = ""
+                Do While (bankEnumeration.hasMoreElements())
 
-                'get next bank
-                bank = bankEnumeration.nextElement()
-                bankDescription = bank.getBankDescription()
-                If bankDescription = "Main Memory" Then
-                    ' The text is cut to the bank size before conversion and written from offset 0
-                    ' with write verification.
-                    CustomText = Left(CustomText, bank.getsize)
-                    ValueWanted = Common.AscStringToSByte(CustomText)
-                    bank.setWriteVerification(True)
-                    ' write some values
-                    bank.write(0, ValueWanted, 0, ValueWanted.Length)
-                    Exit Do
-                End If
-            Loop
-            ' End of critical section
-            Me.DefaultAdapter.endExclusive()
+                    'get next bank
+                    bank = bankEnumeration.nextElement()
+                    bankDescription = bank.getBankDescription()
+                    If bankDescription = "Main Memory" Then
+                        ' The text is cut to the bank size before conversion and written from offset 0
+                        ' with write verification.
+                        CustomText = Left(CustomText, bank.getsize)
+                        ValueWanted = Common.AscStringToSByte(CustomText)
+                        bank.setWriteVerification(True)
+                        ' write some values
+                        bank.write(0, ValueWanted, 0, ValueWanted.Length)
+                        Exit Do
+                    End If
+                Loop
+            Finally
+                ' End of critical section
+                Me.DefaultAdapter.endExclusive()
+            End Try
         ElseIf Me.ButtonType = "DS1923" Or Me.ButtonType = "DS1922" Then
             '***************************************************************************************************************************************************************
             'DS1923 on-button information file
@@ -1093,33 +1096,36 @@ Public Class iButton
             'Exclusive access on 1-Wire
             DefaultAdapter.beginExclusive(True)
 
-            'get the list of memory banks that this iButton supports
-            Dim memBanks As java.util.Enumeration = Me.ds1923.getMemoryBanks()
-            Dim bDescription As String = ""
-            ' While loop through numbands
-            While (memBanks.hasMoreElements())
+            Try
+                'get the list of memory banks that this iButton supports
+                Dim memBanks As java.util.Enumeration = Me.ds1923.getMemoryBanks()
+                Dim bDescription As String = ""
+                ' While loop through numbands
+                While (memBanks.hasMoreElements())
 
-                'get next bank
-                Dim nextBank As Object = memBanks.nextElement()
-                bDescription = nextBank.getBankDescription()
+                    'get next bank
+                    Dim nextBank As Object = memBanks.nextElement()
+                    bDescription = nextBank.getBankDescription()
 
-                ' CustomText is shortened for every bank visited, not only the user data bank. The
-                ' stored text is therefore at most the size of the smallest bank seen up to and
-                ' including that one.
-                CustomText = Left(CustomText, nextBank.getSize)
-                Dim ValWanted As SByte() = Common.AscStringToSByte(CustomText)
-                If bDescription = "User Data Memory" Then
-                    ' write the values to bank with write verification on
-                    nextBank.setWriteVerification(True)
-                    nextBank.write(0, ValWanted, (0), ValWanted.Length)
+                    ' CustomText is shortened for every bank visited, not only the user data bank. The
+                    ' stored text is therefore at most the size of the smallest bank seen up to and
+                    ' including that one.
+                    CustomText = Left(CustomText, nextBank.getSize)
+                    Dim ValWanted As SByte() = Common.AscStringToSByte(CustomText)
+                    If bDescription = "User Data Memory" Then
+                        ' write the values to bank with write verification on
+                        nextBank.setWriteVerification(True)
+                        nextBank.write(0, ValWanted, (0), ValWanted.Length)
 
-                    Exit While
-                End If
-            End While
-            'end of loop through membanks
+                        Exit While
+                    End If
+                End While
+                'end of loop through membanks
 
-            'end of critical section
-            DefaultAdapter.endExclusive()
+            Finally
+                'end of critical section
+                DefaultAdapter.endExclusive()
+            End Try
 
         End If
         Return
@@ -1140,29 +1146,32 @@ Public Class iButton
             '***************************************************************************************************************************************************************
             'Exclusive access on 1-Wire
             Me.DefaultAdapter.beginExclusive(True)
-            ' get the list of memory banks that this iButton supports
+            Try
+                ' get the list of memory banks that this iButton supports
 
-            bankEnumeration = Me.ds1921.getMemoryBanks()
-            While (bankEnumeration.hasMoreElements())
+                bankEnumeration = Me.ds1921.getMemoryBanks()
+                While (bankEnumeration.hasMoreElements())
 
 
-                'get next bank
-                Dim BankDesc As com.dalsemi.onewire.container.MemoryBank = bankEnumeration.nextElement()
-                bankDescription = BankDesc.getBankDescription()
+                    'get next bank
+                    Dim BankDesc As com.dalsemi.onewire.container.MemoryBank = bankEnumeration.nextElement()
+                    bankDescription = BankDesc.getBankDescription()
 
-                If bankDescription = "Main Memory" Then
-                    ' The array has one element more than the bank size. Only the first getSize
-                    ' elements are read, and the last stays zero.
-                    ReDim ValueRead(BankDesc.getSize)
-                    BankDesc.read(0, False, ValueRead, 0, BankDesc.getSize)
-                    CustomDesc = Common.BytesToAscii(ValueRead)
-                    Exit While
-                End If
+                    If bankDescription = "Main Memory" Then
+                        ' The array has one element more than the bank size. Only the first getSize
+                        ' elements are read, and the last stays zero.
+                        ReDim ValueRead(BankDesc.getSize)
+                        BankDesc.read(0, False, ValueRead, 0, BankDesc.getSize)
+                        CustomDesc = Common.BytesToAscii(ValueRead)
+                        Exit While
+                    End If
 
-            End While
+                End While
 
-            'end of critical section
-            DefaultAdapter.endExclusive()
+            Finally
+                'end of critical section
+                DefaultAdapter.endExclusive()
+            End Try
 
         ElseIf Me.ButtonType = "DS1923" Or Me.ButtonType = "DS1922" Then
             '***************************************************************************************************************************************************************
@@ -1170,28 +1179,31 @@ Public Class iButton
             '***************************************************************************************************************************************************************
             'Exclusive access on 1-Wire
             DefaultAdapter.beginExclusive(True)
-            'get the list of memory banks that this iButton supports
-            Dim memBanks As java.util.Enumeration = ds1923.getMemoryBanks()
-            Dim bDescription As String = ""
-            ' While loop through numbands
-            While (memBanks.hasMoreElements())
+            Try
+                'get the list of memory banks that this iButton supports
+                Dim memBanks As java.util.Enumeration = ds1923.getMemoryBanks()
+                Dim bDescription As String = ""
+                ' While loop through numbands
+                While (memBanks.hasMoreElements())
 
-                'get next bank
-                Dim nextBank As com.dalsemi.onewire.container.MemoryBank = memBanks.nextElement()
-                bDescription = nextBank.getBankDescription()
+                    'get next bank
+                    Dim nextBank As com.dalsemi.onewire.container.MemoryBank = memBanks.nextElement()
+                    bDescription = nextBank.getBankDescription()
 
-                If bDescription = "User Data Memory" Then
-                    Dim inf(nextBank.getSize) As SByte
-                    ' read the bank
-                    nextBank.read((0), False, inf, (0), nextBank.getSize)
-                    CustomDesc = Common.BytesToAscii(inf)
+                    If bDescription = "User Data Memory" Then
+                        Dim inf(nextBank.getSize) As SByte
+                        ' read the bank
+                        nextBank.read((0), False, inf, (0), nextBank.getSize)
+                        CustomDesc = Common.BytesToAscii(inf)
 
-                    Exit While
-                End If
-            End While
-            'end of loop through membanks
-            'end of critical section
-            DefaultAdapter.endExclusive()
+                        Exit While
+                    End If
+                End While
+                'end of loop through membanks
+            Finally
+                'end of critical section
+                DefaultAdapter.endExclusive()
+            End Try
 
         End If
         Return CustomDesc
