@@ -1107,11 +1107,8 @@ Public Class iButton
                     Dim nextBank As Object = memBanks.nextElement()
                     bDescription = nextBank.getBankDescription()
 
-                    ' CustomText is shortened for every bank visited, not only the user data bank. The
-                    ' stored text is therefore at most the size of the smallest bank seen up to and
-                    ' including that one.
-                    CustomText = Left(CustomText, nextBank.getSize)
-                    Dim ValWanted As SByte() = Common.AscStringToSByte(CustomText)
+                    ' The text is cut to this bank's size before conversion; CustomText itself is kept.
+                    Dim ValWanted As SByte() = Common.AscStringToSByte(Left(CustomText, nextBank.getSize))
                     If bDescription = "User Data Memory" Then
                         ' write the values to bank with write verification on
                         nextBank.setWriteVerification(True)
