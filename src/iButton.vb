@@ -578,6 +578,7 @@ Public Class iButton
                 End If
             End If
             buttonStats = New SByte() {buttonInfo(6), buttonInfo(7)}
+            ReDim buttonInt(2)
             Buffer.BlockCopy(buttonStats, 0, buttonInt, 0, 2)
             Me.TempSampleRate = buttonInt(0)
             Dim TimeStats() As SByte = New SByte() {buttonInfo(25)}
