@@ -1226,6 +1226,7 @@ Public Class iButton
         ef.txtError.Select(0, 0)
         ef.btnClose.Focus()
         ef.ShowDialog()
+        ef.Dispose()
     End Sub
 
 End Class

@@ -72,6 +72,7 @@ Namespace My
                 errorForm.txtError.Select(0, 0)
                 errorForm.btnClose.Focus()
                 errorForm.ShowDialog()
+                errorForm.Dispose()
 
         End Sub
     End Class
