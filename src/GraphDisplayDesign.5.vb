@@ -204,7 +204,7 @@ Partial Public Class GraphDisplayDesign
     ''' <summary>
     ''' Each action below follows the same pattern. The progress bar is shown on the UI thread, a
     ''' new BackgroundWorker hands the work back to the UI thread, which alone may touch the controls
-    ''' and the chart, and RunWorkerCompleted hides the bar again and throws any error of the work.
+    ''' and the chart, and RunWorkerCompleted hides the bar again and hands any error of the work to the error window.
     ''' </summary>
     Private Sub btnReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReset.Click
         Me.OsProgressBar1.Visible = True
@@ -220,7 +220,7 @@ Partial Public Class GraphDisplayDesign
 
     Private Sub resetAll_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         Me.OsProgressBar1.Visible = False
-        If e.Error IsNot Nothing Then Throw e.Error
+        If e.Error IsNot Nothing Then Application.OnThreadException(e.Error.GetBaseException)
     End Sub
 
     ''' <summary>
@@ -264,7 +264,7 @@ Partial Public Class GraphDisplayDesign
 
     Private Sub showTemperature_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         Me.OsProgressBar1.Visible = False
-        If e.Error IsNot Nothing Then Throw e.Error
+        If e.Error IsNot Nothing Then Application.OnThreadException(e.Error.GetBaseException)
     End Sub
 
     ''' <summary>
@@ -318,7 +318,7 @@ Partial Public Class GraphDisplayDesign
 
     Private Sub showTempAlarm_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         Me.OsProgressBar1.Visible = False
-        If e.Error IsNot Nothing Then Throw e.Error
+        If e.Error IsNot Nothing Then Application.OnThreadException(e.Error.GetBaseException)
     End Sub
 
     ' Show or hide the temp alarm limit lines.
@@ -379,7 +379,7 @@ Partial Public Class GraphDisplayDesign
 
     Private Sub showAverageTemp_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         Me.OsProgressBar1.Visible = False
-        If e.Error IsNot Nothing Then Throw e.Error
+        If e.Error IsNot Nothing Then Application.OnThreadException(e.Error.GetBaseException)
     End Sub
 
     ' Show or hide the average temp line.
@@ -435,7 +435,7 @@ Partial Public Class GraphDisplayDesign
 
     Private Sub changeTempColor_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         Me.OsProgressBar1.Visible = False
-        If e.Error IsNot Nothing Then Throw e.Error
+        If e.Error IsNot Nothing Then Application.OnThreadException(e.Error.GetBaseException)
     End Sub
 
     ''' <summary>
@@ -482,7 +482,7 @@ Partial Public Class GraphDisplayDesign
 
     Private Sub changeTempAlarmColorMin_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         Me.OsProgressBar1.Visible = False
-        If e.Error IsNot Nothing Then Throw e.Error
+        If e.Error IsNot Nothing Then Application.OnThreadException(e.Error.GetBaseException)
     End Sub
 
     Private Sub changeTempAlarmColorMin()
@@ -523,7 +523,7 @@ Partial Public Class GraphDisplayDesign
 
     Private Sub changeTempAlarmColorMax_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         Me.OsProgressBar1.Visible = False
-        If e.Error IsNot Nothing Then Throw e.Error
+        If e.Error IsNot Nothing Then Application.OnThreadException(e.Error.GetBaseException)
     End Sub
 
     Private Sub changeTempAlarmColorMax()
@@ -562,7 +562,7 @@ Partial Public Class GraphDisplayDesign
 
     Private Sub changeTempAverageColor_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         Me.OsProgressBar1.Visible = False
-        If e.Error IsNot Nothing Then Throw e.Error
+        If e.Error IsNot Nothing Then Application.OnThreadException(e.Error.GetBaseException)
     End Sub
 
     Private Sub changeTempAverageColor()
@@ -600,7 +600,7 @@ Partial Public Class GraphDisplayDesign
 
     Private Sub showHumidity_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         Me.OsProgressBar1.Visible = False
-        If e.Error IsNot Nothing Then Throw e.Error
+        If e.Error IsNot Nothing Then Application.OnThreadException(e.Error.GetBaseException)
     End Sub
 
     ''' <summary>
@@ -652,7 +652,7 @@ Partial Public Class GraphDisplayDesign
 
     Private Sub showHumidityAlarm_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         Me.OsProgressBar1.Visible = False
-        If e.Error IsNot Nothing Then Throw e.Error
+        If e.Error IsNot Nothing Then Application.OnThreadException(e.Error.GetBaseException)
     End Sub
 
     ''' <summary>
@@ -711,7 +711,7 @@ Partial Public Class GraphDisplayDesign
 
     Private Sub showAverageHumidity_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         Me.OsProgressBar1.Visible = False
-        If e.Error IsNot Nothing Then Throw e.Error
+        If e.Error IsNot Nothing Then Application.OnThreadException(e.Error.GetBaseException)
     End Sub
 
     ''' <summary>

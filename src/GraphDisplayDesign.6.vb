@@ -30,10 +30,10 @@ Partial Public Class GraphDisplayDesign
 
     Private Sub changeHumidityColour_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         ' The progress bar shown in the click handler is hidden here once the worker finishes.
-        ' RunWorkerCompleted is raised even when DoWork threw; its error is thrown again here, on
-        ' the UI thread, so that it reaches the error window.
+        ' RunWorkerCompleted is raised even when DoWork threw; its error is then handed to the
+        ' program's error window.
         OsProgressBar1.Visible = False
-        If e.Error IsNot Nothing Then Throw e.Error
+        If e.Error IsNot Nothing Then Application.OnThreadException(e.Error.GetBaseException)
     End Sub
 
     Private Sub changeHumidityColour()
@@ -76,7 +76,7 @@ Partial Public Class GraphDisplayDesign
 
     Private Sub changeHumidityAlarmColourMin_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         OsProgressBar1.Visible = False
-        If e.Error IsNot Nothing Then Throw e.Error
+        If e.Error IsNot Nothing Then Application.OnThreadException(e.Error.GetBaseException)
     End Sub
 
     Private Sub changeHumidityAlarmColourMin()
@@ -114,7 +114,7 @@ Partial Public Class GraphDisplayDesign
 
     Private Sub changeHumidityAlarmColourMax_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         OsProgressBar1.Visible = False
-        If e.Error IsNot Nothing Then Throw e.Error
+        If e.Error IsNot Nothing Then Application.OnThreadException(e.Error.GetBaseException)
     End Sub
 
     Private Sub changeHumidityAlarmColourMax()
@@ -152,7 +152,7 @@ Partial Public Class GraphDisplayDesign
 
     Private Sub changeAverageHumidityColour_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         OsProgressBar1.Visible = False
-        If e.Error IsNot Nothing Then Throw e.Error
+        If e.Error IsNot Nothing Then Application.OnThreadException(e.Error.GetBaseException)
     End Sub
 
     Private Sub changeAverageHumidityColour()
@@ -187,7 +187,7 @@ Partial Public Class GraphDisplayDesign
 
     Private Sub showHistogram_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         OsProgressBar1.Visible = False
-        If e.Error IsNot Nothing Then Throw e.Error
+        If e.Error IsNot Nothing Then Application.OnThreadException(e.Error.GetBaseException)
     End Sub
 
     Private Sub showHistogram()
@@ -263,7 +263,7 @@ Partial Public Class GraphDisplayDesign
 
     Private Sub changeHistogramColour_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         OsProgressBar1.Visible = False
-        If e.Error IsNot Nothing Then Throw e.Error
+        If e.Error IsNot Nothing Then Application.OnThreadException(e.Error.GetBaseException)
     End Sub
 
     Private Sub changeHistogramColour()
@@ -289,7 +289,7 @@ Partial Public Class GraphDisplayDesign
     Private Sub datagrid_display_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
 
         OsProgressBar1.Visible = False
-        If e.Error IsNot Nothing Then Throw e.Error
+        If e.Error IsNot Nothing Then Application.OnThreadException(e.Error.GetBaseException)
     End Sub
 
     Public Sub datagrid_display()
@@ -443,7 +443,7 @@ Partial Public Class GraphDisplayDesign
 
     Private Sub removeDataset_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         OsProgressBar1.Visible = False
-        If e.Error IsNot Nothing Then Throw e.Error
+        If e.Error IsNot Nothing Then Application.OnThreadException(e.Error.GetBaseException)
     End Sub
 
     Private Sub removeDataset()
@@ -505,7 +505,7 @@ Partial Public Class GraphDisplayDesign
 
     Private Sub insertDataset_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         OsProgressBar1.Visible = False
-        If e.Error IsNot Nothing Then Throw e.Error
+        If e.Error IsNot Nothing Then Application.OnThreadException(e.Error.GetBaseException)
     End Sub
 
     Private Sub insertDataset()
@@ -772,6 +772,6 @@ Partial Public Class GraphDisplayDesign
 
     Private Sub alarmLogReport_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         OsProgressBar1.Visible = False
-        If e.Error IsNot Nothing Then Throw e.Error
+        If e.Error IsNot Nothing Then Application.OnThreadException(e.Error.GetBaseException)
     End Sub
 End Class

@@ -138,11 +138,11 @@ Partial Public Class GraphDisplayDesign
 
     ''' <summary>
     ''' This runs whether tabularReport finished or threw. The bar is hidden either way, and an
-    ''' error is thrown again on the UI thread so that it reaches the error window.
+    ''' error is handed to the program's error window.
     ''' </summary>
     Private Sub tabularReport_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
         OsProgressBar1.Visible = False
-        If e.Error IsNot Nothing Then Throw e.Error
+        If e.Error IsNot Nothing Then Application.OnThreadException(e.Error.GetBaseException)
     End Sub
 
     ''' <summary>
@@ -303,7 +303,7 @@ Partial Public Class GraphDisplayDesign
 
     Private Sub graphReport_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
         OsProgressBar1.Visible = False
-        If e.Error IsNot Nothing Then Throw e.Error
+        If e.Error IsNot Nothing Then Application.OnThreadException(e.Error.GetBaseException)
     End Sub
 
     ''' <summary>
@@ -416,7 +416,7 @@ Partial Public Class GraphDisplayDesign
 
     Private Sub changeDataset_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
         OsProgressBar1.Visible = False
-        If e.Error IsNot Nothing Then Throw e.Error
+        If e.Error IsNot Nothing Then Application.OnThreadException(e.Error.GetBaseException)
     End Sub
 
     ''' <summary>
@@ -470,7 +470,7 @@ Partial Public Class GraphDisplayDesign
 
     Private Sub changeStartDate_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
         OsProgressBar1.Visible = False
-        If e.Error IsNot Nothing Then Throw e.Error
+        If e.Error IsNot Nothing Then Application.OnThreadException(e.Error.GetBaseException)
     End Sub
 
     Private Sub changeStartDate()
@@ -519,7 +519,7 @@ Partial Public Class GraphDisplayDesign
 
     Private Sub changeEndDate_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
         OsProgressBar1.Visible = False
-        If e.Error IsNot Nothing Then Throw e.Error
+        If e.Error IsNot Nothing Then Application.OnThreadException(e.Error.GetBaseException)
     End Sub
 
     Private Sub changeEndDate()
