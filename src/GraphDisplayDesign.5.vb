@@ -204,7 +204,8 @@ Partial Public Class GraphDisplayDesign
     ''' <summary>
     ''' Each action below follows the same pattern. The progress bar is shown on the UI thread, a
     ''' new BackgroundWorker hands the work back to the UI thread, which alone may touch the controls
-    ''' and the chart, and RunWorkerCompleted hides the bar again and hands any error of the work to the error window.
+    ''' and the chart, and RunWorkerCompleted hides the bar again and hands any error of the work
+    ''' to the error window.
     ''' </summary>
     Private Sub btnReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReset.Click
         Me.OsProgressBar1.Visible = True
