@@ -77,9 +77,7 @@ Public Class iButton
     ''' </summary>
     Public ReadOnly Property ButtonTime()
         Get
-            Dim tmsp As DateTime
-            tmsp = ButtonStartTime.Add(DateTime.Now.Subtract(ThisLoadTime))
-            Return tmsp
+            Return ButtonStartTime.Add(DateTime.Now.Subtract(ThisLoadTime))
         End Get
     End Property
 
@@ -156,15 +154,15 @@ Public Class iButton
 #Region "General Functions"
     Public Sub Load(ByVal adapter As DSPortAdapter, ByVal address As String)
         'Quick procedure for loading button information (Address and Description)
-        Dim ds2404 As com.dalsemi.onewire.container.OneWireContainer
+        Dim device As com.dalsemi.onewire.container.OneWireContainer
         Me.ButtonId = address
         Me.DefaultAdapter = adapter
         Me.DataDescription = "Currently Loaded"
         Try
-            ds2404 = New com.dalsemi.onewire.container.OneWireContainer(Me.DefaultAdapter, Me.ButtonId)
-            ds2404.setSpeed(0, False)
-            ds2404.doSpeed()
-            Me.DeviceType = ds2404.getName()
+            device = New com.dalsemi.onewire.container.OneWireContainer(Me.DefaultAdapter, Me.ButtonId)
+            device.setSpeed(0, False)
+            device.doSpeed()
+            Me.DeviceType = device.getName()
         Catch ex As com.dalsemi.onewire.OneWireException
             ' Returns before the type fields are set. ButtonId and DefaultAdapter already refer to
             ' the new device, while DeviceType, ButtonDesc and ButtonType keep earlier values, and
