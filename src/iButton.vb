@@ -467,12 +467,12 @@ Public Class iButton
                 ' one-byte duration count. Converting an SByte sign-extends it, so every byte is
                 ' masked back to 0–255 before shifting. Example: bytes 44, 1, 0, 3 give position
                 ' 300 and count 3.
-                alarmLoc = (Convert.ToInt32(AlarmLowData(a * 4)) And Convert.ToInt32(&HFF)) _
+                alarmLoc = (Convert.ToInt32(AlarmLowData(a * 4)) And &HFF) _
                            Or ((Convert.ToInt32(AlarmLowData(a * 4 + 1)) << 8) _
-                               And (Convert.ToInt32(&HFF) << 8)) _
+                               And (&HFF << 8)) _
                            Or ((Convert.ToInt32(AlarmLowData(a * 4 + 2)) << 16) _
-                               And (Convert.ToInt32(&HFF) << 16))
-                count = (Convert.ToInt32(&HFF) And Convert.ToInt32(AlarmLowData(a * 4 + 3)))
+                               And (&HFF << 16))
+                count = (&HFF And Convert.ToInt32(AlarmLowData(a * 4 + 3)))
                 ' Max(0, ...) files an alarm that began before the first kept sample under the
                 ' first entry.
                 Me.TempAlarmLog.Add("Low alarm:  " & Me.TempTimes(Math.Max(0, alarmLoc - SampleOffset - 1)))
@@ -481,12 +481,12 @@ Public Class iButton
                 Me.TempAlarmLog.Add("Duration:   " & (count * Me.TempSampleRate).ToString & " minutes")
             Next
             For a = 0 To AlarmHighData.Length / 4 - 1
-                alarmLoc = (Convert.ToInt32(AlarmHighData(a * 4)) And Convert.ToInt32(&HFF)) _
+                alarmLoc = (Convert.ToInt32(AlarmHighData(a * 4)) And &HFF) _
                            Or ((Convert.ToInt32(AlarmHighData(a * 4 + 1)) << 8) _
-                               And (Convert.ToInt32(&HFF) << 8)) _
+                               And (&HFF << 8)) _
                            Or ((Convert.ToInt32(AlarmHighData(a * 4 + 2)) << 16) _
-                               And (Convert.ToInt32(&HFF) << 16))
-                count = (Convert.ToInt32(&HFF) And Convert.ToInt32(AlarmHighData(a * 4 + 3)))
+                               And (&HFF << 16))
+                count = (&HFF And Convert.ToInt32(AlarmHighData(a * 4 + 3)))
                 Me.TempAlarmLog.Add("High alarm: " & Me.TempTimes(Math.Max(0, alarmLoc - SampleOffset - 1)))
                 Me.TempAlarmLog.Add("Duration:   " & (count * Me.TempSampleRate).ToString & " minutes")
             Next
