@@ -694,7 +694,7 @@ Public Class iButton
         Dim Humid As Double
         Dim javaDateTempHumid As java.util.Date
         Dim LogDateTempHumid As DateTime
-        Dim Instance As Integer
+        Dim sampleIndex As Integer
         Try
             ' A fresh container replaces the one from SetInfo. TempEnabled and HumidEnabled still
             ' come from SetInfo, and with both False nothing is read.
@@ -703,7 +703,7 @@ Public Class iButton
                 MsgBox("Error - The Button Is No Longer Present!")
                 Exit Sub
             End If
-            Instance = 0
+            sampleIndex = 0
             Me.TempAlarmLog.Clear()
             Me.HumidityAlarmLog.Clear()
             Me.TempLog.Clear()
@@ -713,7 +713,7 @@ Public Class iButton
             Me.RolloverEnabled = Me.ds1923.isMissionRolloverEnabled()
             If Me.TempEnabled = True Then
                 Dim ButtonInfo() As SByte = Me.ds1923.readDevice
-                Me.TempMissionSamples = CType(Me.ds1923.getMissionSampleCount(0), Integer)
+                Me.TempMissionSamples = Me.ds1923.getMissionSampleCount(0)
                 Me.LowTempAlarmEnabled = Me.ds1923.getMissionAlarmEnable(0, 0)
                 Me.HighTempAlarmEnabled = Me.ds1923.getMissionAlarmEnable(0, 1)
                 Me.TempResolution = Me.ds1923.getMissionResolution(0)
@@ -738,14 +738,14 @@ Public Class iButton
                 Me.TempTimes = Nothing
                 Me.TempSampleCount = Me.ds1923.getMissionSampleCount(0)
                 Me.TempSampleRate = Me.ds1923.getMissionSampleRate(0) / 60
-                Instance = 0
+                sampleIndex = 0
                 If Me.TempSampleCount > 0 Then
-                    For Instance = 0 To Me.TempSampleCount - 1
+                    For sampleIndex = 0 To Me.TempSampleCount - 1
                         ' Each sample time is taken from the device per index rather than derived
                         ' from the rate, and is truncated to whole seconds.
-                        javaDateTempHumid = New java.util.Date(Me.ds1923.getMissionSampleTimeStamp(0, Instance))
+                        javaDateTempHumid = New java.util.Date(Me.ds1923.getMissionSampleTimeStamp(0, sampleIndex))
                         LogDateTempHumid = Me.ConvertToDateTime(javaDateTempHumid.getTime)
-                        Temp = Me.ds1923.getMissionSample(0, Instance)
+                        Temp = Me.ds1923.getMissionSample(0, sampleIndex)
                         If Me.TempReadings Is Nothing Then
                             ReDim Me.TempReadings(0)
                         Else
@@ -786,12 +786,12 @@ Public Class iButton
                 Me.HumiditySampleRate = Me.ds1923.getMissionSampleRate(1)
                 Me.HumidityReadings = Nothing
                 Me.HumidityTimes = Nothing
-                Instance = 0
+                sampleIndex = 0
                 If Me.HumiditySampleCount > 0 Then
-                    For Instance = 0 To Me.HumiditySampleCount - 1
-                        javaDateTempHumid = New java.util.Date(Me.ds1923.getMissionSampleTimeStamp(1, Instance))
+                    For sampleIndex = 0 To Me.HumiditySampleCount - 1
+                        javaDateTempHumid = New java.util.Date(Me.ds1923.getMissionSampleTimeStamp(1, sampleIndex))
                         LogDateTempHumid = Me.ConvertToDateTime(javaDateTempHumid.getTime)
-                        Humid = Me.ds1923.getMissionSample(1, Instance)
+                        Humid = Me.ds1923.getMissionSample(1, sampleIndex)
                         If Me.HumidityReadings Is Nothing Then
                             ReDim Me.HumidityReadings(0)
                         Else
