@@ -1024,7 +1024,7 @@ Public Class iButton
 #End Region
 
 
-#Region "DS1921 Daylight Saving Time Adjustment"
+#Region "Epoch Time"
     ''' <summary>
     ''' Returns milliseconds since the Unix epoch in UTC. Example: a span of 1 day 2 h 3 min 4 s 5
     ''' ms gives 93784 s, then 93784005 ms. The current UTC millisecond equals the span's
