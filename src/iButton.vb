@@ -1111,7 +1111,7 @@ Public Class iButton
                     If bDescription = "User Data Memory" Then
                         ' write the values to bank with write verification on
                         nextBank.setWriteVerification(True)
-                        nextBank.write(0, ValWanted, (0), ValWanted.Length)
+                        nextBank.write(0, ValWanted, 0, ValWanted.Length)
 
                         Exit While
                     End If
@@ -1150,14 +1150,14 @@ Public Class iButton
 
 
                     'get next bank
-                    Dim BankDesc As com.dalsemi.onewire.container.MemoryBank = bankEnumeration.nextElement()
-                    bankDescription = BankDesc.getBankDescription()
+                    Dim bank As com.dalsemi.onewire.container.MemoryBank = bankEnumeration.nextElement()
+                    bankDescription = bank.getBankDescription()
 
                     If bankDescription = "Main Memory" Then
                         ' The array has one element more than the bank size. Only the first getSize
                         ' elements are read, and the last stays zero.
-                        ReDim ValueRead(BankDesc.getSize)
-                        BankDesc.read(0, False, ValueRead, 0, BankDesc.getSize)
+                        ReDim ValueRead(bank.getSize)
+                        bank.read(0, False, ValueRead, 0, bank.getSize)
                         CustomDesc = Common.BytesToAscii(ValueRead)
                         Exit While
                     End If
@@ -1187,10 +1187,10 @@ Public Class iButton
                     bDescription = nextBank.getBankDescription()
 
                     If bDescription = "User Data Memory" Then
-                        Dim inf(nextBank.getSize) As SByte
+                        Dim bankData(nextBank.getSize) As SByte
                         ' read the bank
-                        nextBank.read((0), False, inf, (0), nextBank.getSize)
-                        CustomDesc = Common.BytesToAscii(inf)
+                        nextBank.read(0, False, bankData, 0, nextBank.getSize)
+                        CustomDesc = Common.BytesToAscii(bankData)
 
                         Exit While
                     End If
