@@ -1213,9 +1213,9 @@ Public Class iButton
     ''' continues only after it closes.
     ''' </summary>
     Private Sub HandleError(ByVal ex As Exception, ByVal Message As String, ByVal BaseException As String, ByVal StackTrace As String)
-        Dim err As String = "D" & Format(Now(), "yyyyMMdd") & Format(Now(), "HHmmss")
-        Me.common.WriteLogInfo(err, "BaseException", BaseException, "ErrorLog.xml")
-        Me.common.WriteLogInfo(err, "StackTrace", StackTrace, "ErrorLog.xml")
+        Dim logKey As String = "D" & Format(Now(), "yyyyMMdd") & Format(Now(), "HHmmss")
+        Me.common.WriteLogInfo(logKey, "BaseException", BaseException, "ErrorLog.xml")
+        Me.common.WriteLogInfo(logKey, "StackTrace", StackTrace, "ErrorLog.xml")
         Dim ef As New ErrorForm
         ef.TopMost = True
         ef.ex = ex
