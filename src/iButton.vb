@@ -449,7 +449,7 @@ Public Class iButton
                 If HistogramData(a) <> 0 Then
                     ' Only bins with a nonzero count go to HistLog, while HistTemps and HistCount
                     ' keep every bin, so HistLog entries do not line up with array indexes.
-                    Me.HistLog.Add(Me.common.TempString(histLowC) & " - " & Me.common.TempString((histLowC + (Me.HistBinWidth - Me.TempResolution))) & ": " & HistogramData(a))
+                    Me.HistLog.Add(Me.common.TempString(histLowC) & " - " & Me.common.TempString(histLowC + (Me.HistBinWidth - Me.TempResolution)) & ": " & HistogramData(a))
                 End If
                 histLowC = histLowC + Me.HistBinWidth
             Next
