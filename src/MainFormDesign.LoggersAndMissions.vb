@@ -260,14 +260,14 @@ Partial Class MainFormDesign
         SetScale("F")
     End Sub
 
-    ''' <summary>
-    ''' Saves the scale, so every Common finds it, keeps the alarm settings at the same temperature
-    ''' and shows the data on screen again in the new scale.
-    ''' </summary>
     Private Function TempAlarmSettings() As NumericUpDown()
         Return New NumericUpDown() {nmDS1921LowTempSetting, nmDS1921HighTempSetting, nmDS1923LowTempSetting, nmDS1923HighTempSetting}
     End Function
 
+    ''' <summary>
+    ''' Saves the scale, so every Common finds it, keeps the alarm settings at the same temperature
+    ''' and shows the data on screen again in the new scale.
+    ''' </summary>
     Private Sub SetScale(ByVal scale As String)
         Dim settings() As NumericUpDown = TempAlarmSettings()
         Dim celsius() As Double = (From nm In settings Select common.TempFromDisplay(nm.Value)).ToArray()
