@@ -11,12 +11,12 @@ Imports System.ComponentModel
 
 Partial Public Class MainFormDesign
     Inherits System.Windows.Forms.Form
-#Region " Windows Form Designer generated code "
+#Region " Fields "
 
     Private common As Common
 
 #End Region
-#Region "Preset Localization"
+#Region "Preset loading"
     Private Sub loadPreset1923()
         ' With no preset selected, nothing is read and every control keeps its current value.
         If Me.cbDS1923Presets.SelectedIndex < 0 Then
