@@ -53,7 +53,6 @@ Partial Public Class MainFormDesign
             ' values must fit the control ranges.
             Me.cbDS1923TempResolution.SelectedIndex = common.GetConfigInfo(cbDS1923Presets.SelectedItem.replace(" ", "_"), "TempResolution", "0", "DS1923Presets.xml")(1)
             Me.cbDS1923HumidResolution.SelectedIndex = common.GetConfigInfo(cbDS1923Presets.SelectedItem.replace(" ", "_"), "HumidResolution", "0", "DS1923Presets.xml")(1)
-            Exit Sub
         End If
     End Sub
     ''' <summary>
@@ -198,8 +197,7 @@ Partial Public Class MainFormDesign
             End If
                         
             SaveFileDialog1.InitialDirectory = sRecordsDir
-            Dim result As DialogResult = SaveFileDialog1.ShowDialog()
-            If result <> DialogResult.OK Then
+            If SaveFileDialog1.ShowDialog() <> DialogResult.OK Then
                 System.IO.Directory.SetCurrentDirectory(sCurrDir)
                 Exit Sub
             End If
@@ -244,12 +242,10 @@ Partial Public Class MainFormDesign
     ''' section is empty, so a section's position never changes.
     ''' </summary>
     Private Sub saveMissionData()     
-            Dim oStream As System.IO.Stream
             ' OpenFile opens the file chosen in the dialog for writing, creating it or replacing
             ' its contents.
-            oStream = SaveFileDialog1.OpenFile
             Dim oWrite As System.IO.StreamWriter
-            oWrite = New System.IO.StreamWriter(oStream)
+            oWrite = New System.IO.StreamWriter(SaveFileDialog1.OpenFile)
 
             ' Header values are written unquoted after the first comma, using the current
             ' culture's formatting for dates and numbers.
@@ -343,8 +339,7 @@ Partial Public Class MainFormDesign
         End If
         
         Me.OpenFileDialog1.InitialDirectory = sRecordsDir
-        Dim result As DialogResult = OpenFileDialog1.ShowDialog()
-        If result <> DialogResult.OK Then
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then
             System.IO.Directory.SetCurrentDirectory(sCurrDir)
             AddHandler Me.cbButtons.SelectedIndexChanged, AddressOf cbButtons_SelectedIndexChanged
             Exit Sub
