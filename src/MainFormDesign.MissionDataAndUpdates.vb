@@ -23,11 +23,8 @@ Partial Public Class MainFormDesign
 
         ' This expects OpenFileDialog1 to already hold a chosen file, since OpenFile opens that
         ' selection.
-        Dim fStream As IO.Stream = OpenFileDialog1.OpenFile
-        Using sReader As New StreamReader(fStream)
-            Dim s As String = ""
-
-            s = sReader.ReadLine()
+        Using sReader As New StreamReader(OpenFileDialog1.OpenFile)
+            Dim s As String = sReader.ReadLine()
 
             ' A file with no "Type" line keeps "NONE", so neither the DS1921 nor the DS1923 section is
             ' shown.
@@ -247,7 +244,7 @@ Partial Public Class MainFormDesign
         iButton.TempLog.Clear()
         If Not iButton.TempTimes Is Nothing Then
             For i = 0 To iButton.TempTimes.Length - 1
-                iButton.TempLog.Add(CStr(iButton.TempTimes(i).ToString() + " - " + common.TempString(iButton.TempReadings(i))))
+                iButton.TempLog.Add(iButton.TempTimes(i).ToString() + " - " + common.TempString(iButton.TempReadings(i)))
             Next
         End If
 
@@ -315,13 +312,9 @@ Partial Public Class MainFormDesign
     ''' unspecified kind, which ToLocalTime treats as UTC.
     ''' </summary>
     Private Function ConvertToDateTime(ByVal rawtime As Long, Optional ByVal offset As Long = 0) As DateTime
-        Dim dt As New DateTime
-
         Dim rawstring As String = CStr(rawtime)
         rawstring = rawstring.Substring(0, rawstring.Length - 3)
-        dt = DateAdd("s", CDbl(rawstring), #1/1/1970#).ToLocalTime()
-
-        Return dt
+        Return DateAdd("s", CDbl(rawstring), #1/1/1970#).ToLocalTime()
     End Function
 
     ''' <summary>
