@@ -534,15 +534,15 @@ Partial Public Class GraphDisplayDesign
         Dim serial, desc, customDesc, type As String
         serial = String.Empty
         customDesc = String.Empty
-        Dim CustomDescflag, TempAHiflag, TempALoflag, HumidAHiflag, HumidALoflag As Boolean
+        Dim TempAHiflag, TempALoflag, HumidAHiflag, HumidALoflag As Boolean
         Dim i, TempSampleRate As Integer
-        Dim TempAHi, TempALo, HumidAHi, HumidALo, Temp(), TempMin, TempMax As Double
+        Dim TempAHi, TempALo, HumidAHi, HumidALo, Temp(), TempMax As Double
         Dim MissionStart As Date
-        Dim TempRecord(), HumidRecord(), TempHist() As Double
+        Dim HumidRecord(), TempHist() As Double
         Dim TempCount() As Integer
         Dim TempAlarms, HumidAlarms, TempList, HumidList, TempReadings As ArrayList
         Dim DateTime(), DateTime2() As DateTime
-        Dim TempAEnable, HumidAEnable, TempAbs, ReadData, TempSet, HumidSet As Boolean
+        Dim TempAEnable, HumidAEnable As Boolean
 
         DateTime = Nothing
         Temp = Nothing
