@@ -518,10 +518,10 @@ Partial Public Class GraphDisplayDesign
         dia.Filter = "PelriLio Data Files (*.sbd)|*.sbd|Keyview Data Files (*.kvd)|*.kvd"
 
         ' Files are browsed from Documents\PelriLio, which is created on first use.
-        Dim vo_projectfolder As String = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\PelriLio"
-        If Directory.Exists(vo_projectfolder) = False Then Directory.CreateDirectory(vo_projectfolder)
+        Dim projectFolder As String = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\PelriLio"
+        If Directory.Exists(projectFolder) = False Then Directory.CreateDirectory(projectFolder)
 
-        dia.InitialDirectory = vo_projectfolder
+        dia.InitialDirectory = projectFolder
         Dim result As DialogResult = dia.ShowDialog()
         If result <> Windows.Forms.DialogResult.OK Then
             ' OpenFileDialog can change the process working directory while the user browses, so
@@ -541,12 +541,12 @@ Partial Public Class GraphDisplayDesign
         Dim HumidRecord(), TempHist() As Double
         Dim TempCount() As Integer
         Dim TempAlarms, HumidAlarms, TempList, HumidList, TempReadings As ArrayList
-        Dim DateTime(), DateTime2() As DateTime
+        Dim HumidTimes(), TempTimes() As DateTime
         Dim TempAEnable, HumidAEnable As Boolean
 
-        DateTime = Nothing
+        HumidTimes = Nothing
         Temp = Nothing
-        DateTime2 = Nothing
+        TempTimes = Nothing
         HumidRecord = Nothing
         TempHist = Nothing
         TempCount = Nothing
@@ -617,15 +617,15 @@ Partial Public Class GraphDisplayDesign
                     MissionStart = CDate(recordparse(1))
                 End If
                 ' A Temp line carries a timestamp in field 1 and the reading in field 2. Both arrays
-                ' grow together by one element per line, so Temp(i) belongs to DateTime2(i); three
+                ' grow together by one element per line, so Temp(i) belongs to TempTimes(i); three
                 ' Temp lines give two arrays of length 3.
                 If recordparse(0) = "Temp" Then
-                    If DateTime2 Is Nothing Then
-                        ReDim DateTime2(0)
+                    If TempTimes Is Nothing Then
+                        ReDim TempTimes(0)
                     Else
-                        ReDim Preserve DateTime2(DateTime2.GetUpperBound(0) + 1)
+                        ReDim Preserve TempTimes(TempTimes.GetUpperBound(0) + 1)
                     End If
-                    DateTime2(DateTime2.Length - 1) = CDate(recordparse(1))
+                    TempTimes(TempTimes.Length - 1) = CDate(recordparse(1))
                     If Temp Is Nothing Then
                         ReDim Temp(0)
                     Else
@@ -634,12 +634,12 @@ Partial Public Class GraphDisplayDesign
                     Temp(Temp.Length - 1) = CDbl(recordparse(2))
                 End If
                 If recordparse(0) = "Humidity" Then
-                    If DateTime Is Nothing Then
-                        ReDim DateTime(0)
+                    If HumidTimes Is Nothing Then
+                        ReDim HumidTimes(0)
                     Else
-                        ReDim Preserve DateTime(DateTime.GetUpperBound(0) + 1)
+                        ReDim Preserve HumidTimes(HumidTimes.GetUpperBound(0) + 1)
                     End If
-                    DateTime(DateTime.Length - 1) = CDate(recordparse(1))
+                    HumidTimes(HumidTimes.Length - 1) = CDate(recordparse(1))
                     If HumidRecord Is Nothing Then
                         ReDim HumidRecord(0)
                     Else
@@ -692,27 +692,27 @@ Partial Public Class GraphDisplayDesign
         If type = "DS1923" Then
             HumidList.Clear()
             If HumidRecord IsNot Nothing Then
-                For i = 0 To (DateTime.Length - 1)
+                For i = 0 To (HumidTimes.Length - 1)
                     ' Each humidity reading becomes text of the form "time - value C".
-                    HumidList.Add(DateTime(i).ToString & " - " & HumidRecord(i) & " C")
+                    HumidList.Add(HumidTimes(i).ToString & " - " & HumidRecord(i) & " C")
                 Next
             End If
         End If
         TempReadings.Clear()
-        If DateTime2 IsNot Nothing Then
-            For i = 0 To (DateTime2.Length - 1)
-                TempReadings.Add(DateTime2(i).ToString & " - " & (common.TempString(Temp(i))))
+        If TempTimes IsNot Nothing Then
+            For i = 0 To (TempTimes.Length - 1)
+                TempReadings.Add(TempTimes(i).ToString & " - " & (common.TempString(Temp(i))))
             Next
         End If
 
         Directory.SetCurrentDirectory(currentdir)
         ' Store the data
         Dim graph As New Common.GraphData(customDesc, type, MissionStart, _
-                                          TempSampleRate, Temp, HumidRecord, TempHist, TempCount, If(DateTime2, DateTime), _
+                                          TempSampleRate, Temp, HumidRecord, TempHist, TempCount, If(TempTimes, HumidTimes), _
                                           TempAlarms, TempALo, TempAHi, HumidALo, HumidAHi, _
                                           serial, TempAHiflag, TempALoflag, HumidAHiflag, HumidALoflag)
-        ' The GraphData above receives DateTime2, the temperature timestamps, as its only time
-        ' list, or DateTime, the humidity timestamps, when the file has no temperatures. The grid
+        ' The GraphData above receives TempTimes, the temperature timestamps, as its only time
+        ' list, or HumidTimes, the humidity timestamps, when the file has no temperatures. The grid
         ' later pairs HumidArray(i) with TimeArray(i) by index, so the humidity readings must line
         ' up with the temperature readings.
         graph.TempAverageDisplay(False)
