@@ -316,7 +316,7 @@ Partial Public Class GraphDisplayDesign
             Dim tableStyle As New DataGridTableStyle
             ' The grid applies this style to the table only because its MappingName equals the
             ' DataTable's TableName.
-            tableStyle.MappingName = dtDataSet.TableName.ToString
+            tableStyle.MappingName = dtDataSet.TableName
 
             Dim ColumnReading As New DataGridTextBoxColumn
             Dim ColumnTemperature As New DataGridTextBoxColumn
