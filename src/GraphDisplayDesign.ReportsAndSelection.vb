@@ -45,8 +45,7 @@ Partial Public Class GraphDisplayDesign
         End If
 
         'OTHER DATA
-        Dim ds = New DataSet
-        ds = New DataSet("DataSet1")
+        Dim ds = New DataSet("DataSet1")
         ds.Tables.Add(alarmLog)
 
         Dim general = New DataTable
@@ -91,8 +90,7 @@ Partial Public Class GraphDisplayDesign
         ' be installed there for each user.
         FileReportSlot1.FilePath = System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\Dravevia\PelriLio\Reports\AlarmLog.rst"
 
-        Dim doc As PerpetuumSoft.Reporting.DOM.Document = New PerpetuumSoft.Reporting.DOM.Document
-        doc = FileReportSlot1.LoadReport()
+        Dim doc As PerpetuumSoft.Reporting.DOM.Document = FileReportSlot1.LoadReport()
         FileReportSlot1.SaveReport(doc)
 
         Dim previewForm As New PerpetuumSoft.Reporting.View.PreviewForm
@@ -261,8 +259,7 @@ Partial Public Class GraphDisplayDesign
 
         FileReportSlot1.FilePath = System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\Dravevia\PelriLio\Reports\TabularReport.rst"
 
-        Dim doc As PerpetuumSoft.Reporting.DOM.Document = New PerpetuumSoft.Reporting.DOM.Document
-        doc = FileReportSlot1.LoadReport()
+        Dim doc As PerpetuumSoft.Reporting.DOM.Document = FileReportSlot1.LoadReport()
         FileReportSlot1.SaveReport(doc)
 
         Dim previewForm As New PerpetuumSoft.Reporting.View.PreviewForm
@@ -354,8 +351,7 @@ Partial Public Class GraphDisplayDesign
 
         FileReportSlot1.FilePath = System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\Dravevia\PelriLio\Reports\GraphReport.rst"
 
-        Dim doc As PerpetuumSoft.Reporting.DOM.Document = New PerpetuumSoft.Reporting.DOM.Document
-        doc = FileReportSlot1.LoadReport()
+        Dim doc As PerpetuumSoft.Reporting.DOM.Document = FileReportSlot1.LoadReport()
         FileReportSlot1.SaveReport(doc)
 
         Dim previewForm As New PerpetuumSoft.Reporting.View.PreviewForm
