@@ -574,7 +574,6 @@ Partial Public Class GraphDisplayDesign
             txtXAxis.Text = m_HorizontalAxisCursor.Value.ToString("0.00")
             txtYAxis.Text = m_VerticalAxisCursor.Value.ToString("0.00")
         Else
-            tempDate = New Date
             ' The line chart stores time as an OLE Automation value. The whole part counts days
             ' and the fraction is the time of day, so 0.25 is 06:00 and 0.5 is noon.
             tempDate = Date.FromOADate(m_HorizontalAxisCursor.Value)
