@@ -619,11 +619,9 @@ Partial Public Class GraphDisplayDesign
     ''' </summary>
     Private Function getChartImage() As Byte()
         Dim ms As New MemoryStream
-        Dim bm As New Bitmap(736, 336, PixelFormat.Format32bppPArgb)
         nccGraph.ImageExporter.SaveToStream(ms, NImageFormat.CreateImageFormat("image/jpeg"))
         Dim temp() As Byte
         temp = ms.ToArray
-        bm.Dispose()
         ms.Close()
         Return temp
     End Function
