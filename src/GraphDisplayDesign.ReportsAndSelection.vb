@@ -45,8 +45,7 @@ Partial Public Class GraphDisplayDesign
         End If
 
         'OTHER DATA
-        Dim ds = New DataSet
-        ds = New DataSet("DataSet1")
+        Dim ds = New DataSet("DataSet1")
         ds.Tables.Add(alarmLog)
 
         Dim general = New DataTable
@@ -91,8 +90,7 @@ Partial Public Class GraphDisplayDesign
         ' be installed there for each user.
         FileReportSlot1.FilePath = System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\Dravevia\PelriLio\Reports\AlarmLog.rst"
 
-        Dim doc As PerpetuumSoft.Reporting.DOM.Document = New PerpetuumSoft.Reporting.DOM.Document
-        doc = FileReportSlot1.LoadReport()
+        Dim doc As PerpetuumSoft.Reporting.DOM.Document = FileReportSlot1.LoadReport()
         FileReportSlot1.SaveReport(doc)
 
         Dim previewForm As New PerpetuumSoft.Reporting.View.PreviewForm
@@ -261,8 +259,7 @@ Partial Public Class GraphDisplayDesign
 
         FileReportSlot1.FilePath = System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\Dravevia\PelriLio\Reports\TabularReport.rst"
 
-        Dim doc As PerpetuumSoft.Reporting.DOM.Document = New PerpetuumSoft.Reporting.DOM.Document
-        doc = FileReportSlot1.LoadReport()
+        Dim doc As PerpetuumSoft.Reporting.DOM.Document = FileReportSlot1.LoadReport()
         FileReportSlot1.SaveReport(doc)
 
         Dim previewForm As New PerpetuumSoft.Reporting.View.PreviewForm
@@ -354,8 +351,7 @@ Partial Public Class GraphDisplayDesign
 
         FileReportSlot1.FilePath = System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\Dravevia\PelriLio\Reports\GraphReport.rst"
 
-        Dim doc As PerpetuumSoft.Reporting.DOM.Document = New PerpetuumSoft.Reporting.DOM.Document
-        doc = FileReportSlot1.LoadReport()
+        Dim doc As PerpetuumSoft.Reporting.DOM.Document = FileReportSlot1.LoadReport()
         FileReportSlot1.SaveReport(doc)
 
         Dim previewForm As New PerpetuumSoft.Reporting.View.PreviewForm
@@ -578,7 +574,6 @@ Partial Public Class GraphDisplayDesign
             txtXAxis.Text = m_HorizontalAxisCursor.Value.ToString("0.00")
             txtYAxis.Text = m_VerticalAxisCursor.Value.ToString("0.00")
         Else
-            tempDate = New Date
             ' The line chart stores time as an OLE Automation value. The whole part counts days
             ' and the fraction is the time of day, so 0.25 is 06:00 and 0.5 is noon.
             tempDate = Date.FromOADate(m_HorizontalAxisCursor.Value)
@@ -624,11 +619,9 @@ Partial Public Class GraphDisplayDesign
     ''' </summary>
     Private Function getChartImage() As Byte()
         Dim ms As New MemoryStream
-        Dim bm As New Bitmap(736, 336, PixelFormat.Format32bppPArgb)
         nccGraph.ImageExporter.SaveToStream(ms, NImageFormat.CreateImageFormat("image/jpeg"))
         Dim temp() As Byte
         temp = ms.ToArray
-        bm.Dispose()
         ms.Close()
         Return temp
     End Function
