@@ -1,4 +1,4 @@
-' Stand-in for Nevron Chart, part 1: the licence, the graphics styles, and the chart model (charts,
+' Stand-in for Nevron Chart: the licence, the graphics styles, and the chart model (charts,
 ' axes with scale configurators, strips, paging views, constant lines and cursors, line and bar
 ' series filled from DataTable columns). The control that draws it is in NevronControl.vb.
 Imports Nevron.GraphicsCore

@@ -1,4 +1,4 @@
-' Stand-in for Nevron Chart, part 2 (Nevron.Chart.WinForm): the chart control. It paints its first
+' Stand-in for Nevron Chart (Nevron.Chart.WinForm): the chart control. It paints its first
 ' visible chart plainly with System.Drawing (visible series as lines, bar series as bars, constant
 ' lines, interlaced strips, labels and titles), moves the axis cursors to the value under the mouse
 ' while a data cursor tool is in its tools, zooms the axes' paging views by dragging while a data

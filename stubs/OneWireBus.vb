@@ -1,4 +1,4 @@
-' Stand-in for OneWireAPI.NET, part 2: the simulated 1-Wire bus behind the containers in OneWire.vb.
+' Stand-in for OneWireAPI.NET: the simulated 1-Wire bus behind the containers in OneWire.vb.
 '
 ' The bus is a plain text file: the environment variable PELRILIO_BUS names it, else it is PelriLio/bus.txt
 ' in the application-data folder (~/.config/PelriLio/bus.txt). It is read again on every access (a logger
