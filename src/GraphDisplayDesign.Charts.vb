@@ -222,7 +222,7 @@ Partial Public Class GraphDisplayDesign
 
         'Set the paging view of the vertical axis
         chart.Axis(StandardAxis.PrimaryY).PagingView = New NNumericAxisPagingView()
-        chart.Axis(StandardAxis.PrimaryY).PagingView.MinPageLength = 0.000009999999747378752
+        chart.Axis(StandardAxis.PrimaryY).PagingView.MinPageLength = 0.00001F
 
         chart.RangeSelections.Clear()
 
@@ -231,8 +231,8 @@ Partial Public Class GraphDisplayDesign
         rangeSelection.MinHorizontalPageSize = 0
         rangeSelection.MinVerticalPageSize = 0
         rangeSelection.ZoomOutResetsAxis = False
-        rangeSelection.HorizontalAxisId = Fix(StandardAxis.PrimaryX)
-        rangeSelection.VerticalAxisId = Fix(StandardAxis.PrimaryY)
+        rangeSelection.HorizontalAxisId = StandardAxis.PrimaryX
+        rangeSelection.VerticalAxisId = StandardAxis.PrimaryY
         rangeSelection.PreserveAspectRatio = False
         rangeSelection.HorizontalValueSnapper = Nothing
         rangeSelection.VerticalValueSnapper = Nothing
@@ -245,11 +245,10 @@ Partial Public Class GraphDisplayDesign
 
 
         'Add the data zoom tool to the controller
-        Dim dataZoom As NTool = dataZoomTool
         ' Clearing drops any earlier tool. setupTempHumDataCursor clears the same list, so
         ' whichever of the two runs last leaves the only active tool.
         chartControl.Controller.Tools.Clear()
-        chartControl.Controller.Tools.Add(dataZoom)
+        chartControl.Controller.Tools.Add(dataZoomTool)
     End Sub
 
     Private Sub setupTempHumDataCursor()
@@ -260,13 +259,13 @@ Partial Public Class GraphDisplayDesign
 
         'Create the horizontal axis cursor which occurs when time value is changed
         m_HorizontalAxisCursor = New NAxisCursor()
-        m_HorizontalAxisCursor.BeginEndAxis = Fix(StandardAxis.PrimaryY)
+        m_HorizontalAxisCursor.BeginEndAxis = StandardAxis.PrimaryY
         ' Both cursors share one handler.
         AddHandler m_HorizontalAxisCursor.ValueChanged, AddressOf OnDataCursorChange
 
         'Create the vertical axis cursor which occurs when temperature value is changed
         m_VerticalAxisCursor = New NAxisCursor()
-        m_VerticalAxisCursor.BeginEndAxis = Fix(StandardAxis.PrimaryX)
+        m_VerticalAxisCursor.BeginEndAxis = StandardAxis.PrimaryX
         AddHandler m_VerticalAxisCursor.ValueChanged, AddressOf OnDataCursorChange
 
         'Allow for mouse movements for cursor
