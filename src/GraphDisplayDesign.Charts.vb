@@ -336,16 +336,16 @@ Partial Public Class GraphDisplayDesign
     End Sub
 
     Private Sub setupHistChartYAxis()
-        Dim yAxis1 As NStandardScaleConfigurator = histChart.Axis(StandardAxis.PrimaryY).ScaleConfigurator
-        yAxis1.Title.Text = "Count"
+        Dim yAxis As NStandardScaleConfigurator = histChart.Axis(StandardAxis.PrimaryY).ScaleConfigurator
+        yAxis.Title.Text = "Count"
 
         'Setup Strips
-        Dim yAxis1Strip As New NScaleStripStyle()
-        yAxis1Strip.FillStyle = New NColorFillStyle(Color.LightGray)
-        yAxis1Strip.SetShowAtWall(ChartWallType.Back, True)
-        yAxis1Strip.SetShowAtWall(ChartWallType.Left, True)
-        yAxis1Strip.Interlaced = True
-        yAxis1.StripStyles.Add(yAxis1Strip)
+        Dim yAxisStrip As New NScaleStripStyle()
+        yAxisStrip.FillStyle = New NColorFillStyle(Color.LightGray)
+        yAxisStrip.SetShowAtWall(ChartWallType.Back, True)
+        yAxisStrip.SetShowAtWall(ChartWallType.Left, True)
+        yAxisStrip.Interlaced = True
+        yAxis.StripStyles.Add(yAxisStrip)
     End Sub
 
     Private Sub setupHistLegend()
@@ -512,11 +512,11 @@ Partial Public Class GraphDisplayDesign
             End If
         Next
 
-        'Fill the line series from the data table
+        'Fill the bar series from the data table
         barSeries.XValues.FillFromDataTable(dataTable, "Reading")
         barSeries.Values.FillFromDataTable(dataTable, "Count")
 
-        'Setting some general attributes of the line series
+        'Setting some general attributes of the bar series
         barSeries.UseXValues = True
 
         barSeries.BorderStyle.Width = New NLength(1, NGraphicsUnit.Pixel)
@@ -538,7 +538,7 @@ Partial Public Class GraphDisplayDesign
             If graphData.HistCounts(i) > 0 Then dataTable.Rows.Add(Format(graphData.HistArray(i), "n2"), graphData.HistCounts(i))
         Next
 
-        'Fill the line series from the data table
+        'Fill the bar series from the data table
         s.XValues.FillFromDataTable(dataTable, "Reading")
         s.Values.FillFromDataTable(dataTable, "Count")
         s.UseXValues = True
