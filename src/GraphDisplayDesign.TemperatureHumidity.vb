@@ -232,8 +232,7 @@ Partial Public Class GraphDisplayDesign
     Private Sub resetAll()
         DataArray(SelectedIndex).Reset()
         UpdateDatasetControl()
-        Dim series As NSeries = Nothing
-        series = Me.getChartSeries(Me.tempHumChart, DataArray(SelectedIndex).ButtonId + "Temp")
+        Dim series As NSeries = Me.getChartSeries(Me.tempHumChart, DataArray(SelectedIndex).ButtonId + "Temp")
         If (series IsNot Nothing) Then
             Me.rebindLineSeries(series, DataArray(SelectedIndex), "Temp")
         End If

@@ -99,7 +99,7 @@ Partial Public Class GraphDisplayDesign
     ''' </summary>
     Public DataArray() As Common.GraphData
 
-    Public SelectedIndex As Integer = 0 'flag to indicate that a new listbox item has been selected
+    Public SelectedIndex As Integer = 0 'index of the selected dataset, in cbGraphData and in DataArray
 
     Public TempScale As String 'flag to hold value indicating temperature scale
     ''' <summary>
