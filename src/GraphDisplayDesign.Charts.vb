@@ -222,7 +222,7 @@ Partial Public Class GraphDisplayDesign
 
         'Set the paging view of the vertical axis
         chart.Axis(StandardAxis.PrimaryY).PagingView = New NNumericAxisPagingView()
-        chart.Axis(StandardAxis.PrimaryY).PagingView.MinPageLength = 0.000009999999747378752
+        chart.Axis(StandardAxis.PrimaryY).PagingView.MinPageLength = 0.00001F
 
         chart.RangeSelections.Clear()
 
@@ -231,8 +231,8 @@ Partial Public Class GraphDisplayDesign
         rangeSelection.MinHorizontalPageSize = 0
         rangeSelection.MinVerticalPageSize = 0
         rangeSelection.ZoomOutResetsAxis = False
-        rangeSelection.HorizontalAxisId = Fix(StandardAxis.PrimaryX)
-        rangeSelection.VerticalAxisId = Fix(StandardAxis.PrimaryY)
+        rangeSelection.HorizontalAxisId = StandardAxis.PrimaryX
+        rangeSelection.VerticalAxisId = StandardAxis.PrimaryY
         rangeSelection.PreserveAspectRatio = False
         rangeSelection.HorizontalValueSnapper = Nothing
         rangeSelection.VerticalValueSnapper = Nothing
@@ -245,11 +245,10 @@ Partial Public Class GraphDisplayDesign
 
 
         'Add the data zoom tool to the controller
-        Dim dataZoom As NTool = dataZoomTool
         ' Clearing drops any earlier tool. setupTempHumDataCursor clears the same list, so
         ' whichever of the two runs last leaves the only active tool.
         chartControl.Controller.Tools.Clear()
-        chartControl.Controller.Tools.Add(dataZoom)
+        chartControl.Controller.Tools.Add(dataZoomTool)
     End Sub
 
     Private Sub setupTempHumDataCursor()
@@ -260,13 +259,13 @@ Partial Public Class GraphDisplayDesign
 
         'Create the horizontal axis cursor which occurs when time value is changed
         m_HorizontalAxisCursor = New NAxisCursor()
-        m_HorizontalAxisCursor.BeginEndAxis = Fix(StandardAxis.PrimaryY)
+        m_HorizontalAxisCursor.BeginEndAxis = StandardAxis.PrimaryY
         ' Both cursors share one handler.
         AddHandler m_HorizontalAxisCursor.ValueChanged, AddressOf OnDataCursorChange
 
         'Create the vertical axis cursor which occurs when temperature value is changed
         m_VerticalAxisCursor = New NAxisCursor()
-        m_VerticalAxisCursor.BeginEndAxis = Fix(StandardAxis.PrimaryX)
+        m_VerticalAxisCursor.BeginEndAxis = StandardAxis.PrimaryX
         AddHandler m_VerticalAxisCursor.ValueChanged, AddressOf OnDataCursorChange
 
         'Allow for mouse movements for cursor
@@ -337,16 +336,16 @@ Partial Public Class GraphDisplayDesign
     End Sub
 
     Private Sub setupHistChartYAxis()
-        Dim yAxis1 As NStandardScaleConfigurator = histChart.Axis(StandardAxis.PrimaryY).ScaleConfigurator
-        yAxis1.Title.Text = "Count"
+        Dim yAxis As NStandardScaleConfigurator = histChart.Axis(StandardAxis.PrimaryY).ScaleConfigurator
+        yAxis.Title.Text = "Count"
 
         'Setup Strips
-        Dim yAxis1Strip As New NScaleStripStyle()
-        yAxis1Strip.FillStyle = New NColorFillStyle(Color.LightGray)
-        yAxis1Strip.SetShowAtWall(ChartWallType.Back, True)
-        yAxis1Strip.SetShowAtWall(ChartWallType.Left, True)
-        yAxis1Strip.Interlaced = True
-        yAxis1.StripStyles.Add(yAxis1Strip)
+        Dim yAxisStrip As New NScaleStripStyle()
+        yAxisStrip.FillStyle = New NColorFillStyle(Color.LightGray)
+        yAxisStrip.SetShowAtWall(ChartWallType.Back, True)
+        yAxisStrip.SetShowAtWall(ChartWallType.Left, True)
+        yAxisStrip.Interlaced = True
+        yAxis.StripStyles.Add(yAxisStrip)
     End Sub
 
     Private Sub setupHistLegend()
@@ -513,11 +512,11 @@ Partial Public Class GraphDisplayDesign
             End If
         Next
 
-        'Fill the line series from the data table
+        'Fill the bar series from the data table
         barSeries.XValues.FillFromDataTable(dataTable, "Reading")
         barSeries.Values.FillFromDataTable(dataTable, "Count")
 
-        'Setting some general attributes of the line series
+        'Setting some general attributes of the bar series
         barSeries.UseXValues = True
 
         barSeries.BorderStyle.Width = New NLength(1, NGraphicsUnit.Pixel)
@@ -539,7 +538,7 @@ Partial Public Class GraphDisplayDesign
             If graphData.HistCounts(i) > 0 Then dataTable.Rows.Add(Format(graphData.HistArray(i), "n2"), graphData.HistCounts(i))
         Next
 
-        'Fill the line series from the data table
+        'Fill the bar series from the data table
         s.XValues.FillFromDataTable(dataTable, "Reading")
         s.Values.FillFromDataTable(dataTable, "Count")
         s.UseXValues = True
