@@ -201,7 +201,7 @@ Public Class Common
         Public TempAlarmMin, TempAlarmMax, HumidAlarmMin, HumidAlarmMax As Double
         Public TempAlarmMaxEnabled, TempAlarmMinEnabled, HumidAlarmMaxEnabled, HumidAlarmMinEnabled As Boolean
         Public ShowTemp, ShowHumid, ShowHist, ShowTempAlarms, ShowHumidAlarms, ShowTempAverage, ShowHumidAverage As Boolean
-        Public TempColor, HumidColor, Histcolor, TempAlarmMinColor, HumidAlarmMinColor, TempAlarmMaxColor, HumidAlarmMaxColor, TempAverageColor, HumidAverageColor As Color
+        Public TempColor, HumidColor, HistColor, TempAlarmMinColor, HumidAlarmMinColor, TempAlarmMaxColor, HumidAlarmMaxColor, TempAverageColor, HumidAverageColor As Color
         Public StartIndex, EndIndex As Integer
         Public StartDate, EndDate As DateTime
 
@@ -297,7 +297,7 @@ Public Class Common
                              ByVal tempAlarmMax As Color, ByVal humidAlarmMax As Color, ByVal tempAverage As Color, ByVal humidAverage As Color)
             TempColor = temp
             HumidColor = humid
-            Histcolor = hist
+            HistColor = hist
             TempAlarmMinColor = tempAlarmMin
             HumidAlarmMinColor = humidAlarmMin
             TempAlarmMaxColor = tempAlarmMax

@@ -270,9 +270,9 @@ Partial Public Class GraphDisplayDesign
         ' The button's BackColor also serves as the stored histogram colour, because showHistogram
         ' passes btnHistColor.BackColor when it creates the series later.
         btnHistColor.BackColor = ColorDialog1.Color
-        DataArray(SelectedIndex).Histcolor = ColorDialog1.Color
+        DataArray(SelectedIndex).HistColor = ColorDialog1.Color
         With DataArray(SelectedIndex)
-            .Histcolor = ColorDialog1.Color
+            .HistColor = ColorDialog1.Color
             Dim series1 As NSeries = getChartSeries(histChart, .ButtonId & "Hist")
             If (series1 IsNot Nothing) Then
                 series1.BorderStyle.Color = ColorDialog1.Color

@@ -164,7 +164,7 @@ Partial Public Class GraphDisplayDesign
             ' so they must be loaded before any show routine runs.
             btnTempColor.BackColor = graphData.TempColor
             btnHumidColor.BackColor = graphData.HumidColor
-            btnHistColor.BackColor = graphData.Histcolor
+            btnHistColor.BackColor = graphData.HistColor
 
             btnTempAlarmColor.BackColor = graphData.TempAlarmMinColor
             btnHumidAlarmColor.BackColor = graphData.HumidAlarmMinColor

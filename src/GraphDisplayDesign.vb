@@ -113,8 +113,8 @@ Partial Public Class GraphDisplayDesign
     ''' Two separate chart objects are kept so the temperature/humidity plot and the histogram can
     ''' be set up independently.
     ''' </summary>
-    Private tempHumChart As NChart  'the object holding chart information before it is acctually drawn
-    Private histChart As NChart  'the object holding chart information before it is acctually drawn
+    Private tempHumChart As NChart  'the object holding chart information before it is actually drawn
+    Private histChart As NChart  'the object holding chart information before it is actually drawn
     Private m_HorizontalAxisCursor As NAxisCursor 'axis cursor for the horizontal axis
     Private m_VerticalAxisCursor As NAxisCursor 'axis cursor for the the vertical axis
 
